@@ -1,0 +1,152 @@
+using System;
+
+namespace EasyRaster.WF
+{
+	/// <summary>
+	/// Arbeitsschritt zum Ausdruck eines Datensatzes
+	/// </summary>
+	[Serializable]
+	public class Print : WorkStepBase, IWorkStep
+	{
+		#region Member variables und Properties
+
+		private Guid workflowId = Guid.Empty;
+		
+		/// <summary>
+		/// Id des zugehörigen Workflows
+		/// </summary>
+		public Guid WorkflowId
+		{
+			get { return workflowId; }
+			set { workflowId = value; }
+		}
+		
+		private Guid id = Guid.NewGuid ();
+		
+		/// <summary>
+		/// Gibt die Schritt-Id an
+		/// </summary>
+		public Guid Id 
+		{ 
+			get { return id; }
+			set { id = value; }
+		}
+
+		
+		/// <summary>
+		/// Typkennung des Arbeitsschritts
+		/// </summary>
+		public int TypeId 
+		{ 
+			get { return 10; }
+		}
+		
+		
+		private string stepName = "Daten drucken";
+		
+		/// <summary>
+		/// Name des Arbeitsschritts
+		/// </summary>
+		public string StepName
+		{
+			get { return stepName; }
+			set { stepName = value; }
+		}		
+		
+		
+		private int position = 0;
+		
+		/// <summary>
+		/// Position innerhalb des Arbeitsablaufs, fortlaufend von 0 ... n
+		/// </summary>
+		public int Position
+		{
+			get { return position; }
+			set
+			{ 
+				if (value < 0)
+				{
+					throw new ArgumentOutOfRangeException ("Position", "Der Wert für die Position eines Arbeitsschrittes muss folgender Bedingung genügen: p ≥ 0");
+				}
+
+				position = value; 
+			}
+		}
+		
+		#endregion 
+		
+		#region Konstruktoren
+		
+		/// <summary>
+		/// Konstruktor
+		/// </summary>
+		public Print ()
+		{
+		}
+	
+	
+		/// <summary>
+		/// Konstruktor
+		/// </summary>
+		/// <param name="workflowId">Id des zugehörigen Workflows</param>
+		public Print (Guid workflowId)
+		{
+			this.workflowId = workflowId;
+		}
+	
+	
+		#endregion 
+		
+		
+		#region allgemeine Memberfunktionen
+		
+		/// <summary>
+		/// Erstellt neue Ids für diesen Schritt
+		/// </summary>
+		/// <param name="newWorkflowId">neue Id des übergeordneten Workflows</param>
+		public void NewId (Guid newWorkflowId)
+		{
+			workflowId = newWorkflowId;
+			id = Guid.NewGuid ();
+		}
+		
+		#endregion 
+
+		
+		#region IWorkStep-Memberfunktionen
+
+		/// <summary>
+		/// Dieser Arbeitsschritt kann nicht parallel ausgeführt werden.
+		/// </summary>
+		public bool ExecutesSynchronous { get { return true; } }
+
+		/// <summary>
+		/// Führt den Arbeitsschritt aus
+		/// </summary>
+		/// <returns>Ergebnis des Arbeitsschritts</returns>
+		public WorkStepResult Execute ()
+		{
+			// Hier besteht nur ein Platzhalter
+			return WorkStepResult.Failed;
+		}
+	
+	
+		/// <summary>
+		/// Setzt den Arbeitsschritt auf den Ursprungszustand zurück
+		/// </summary>
+		/// <param name="toRepeat">Statusrückstellung bei Wiederholung</param>
+		public void Reset (bool toRepeat)
+		{
+		}
+
+
+		/// <summary>
+		/// Führt diesen Arbeitsschritt nicht aus, tut nichts
+		/// </summary>
+		public void Skip ()
+		{
+		}
+		
+		#endregion 
+	}
+}
