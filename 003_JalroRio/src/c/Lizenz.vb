@@ -323,7 +323,7 @@ Namespace c
           _DatumGültigkeit = DateAdd(DateInterval.Year, 50R, CDate(_DatumRegistrierung)).ToString
         End If
         Call Out("Lizenz.DatumGültigkeit wurde gesetzt. Value neu: " & _DatumGültigkeit)
-      Catch ex As Exception
+      Catch ex As System.Exception
         Call Out("Gültigkeitsdatum konnte nicht ermittelt werden")
         _DatumGültigkeit = String.Empty
       End Try

@@ -485,8 +485,8 @@ Namespace c
                     Text += .Rechner.ToKey() & vbNewLine
                     Text += "Key = " & _GUID
 
-                    ' Key.a holds ciphertext under Wert, not plain text.
-                    Key.a = Text_Serialisieren(Text, Wert)
+                    ' Key.Key holds ciphertext under Wert, not plain text.
+                    Key.Key = Text_Serialisieren(Text, Wert)
 
                     If Not Key.PrüfungKey Then
                         Key.ReadValues()
@@ -628,12 +628,12 @@ Namespace c
             Try
                 'Prüfung auf Gültigkeit Registrierung-Key
                 KopieRegistrierung = Registrierung_Laden(Pfad)
-                ' The file's Key.a holds a second copy of the registration, encrypted with the
+                ' The file's Key.Key holds a second copy of the registration, encrypted with the
                 ' caller's Wert rather than _Serialisierung. Every check below compares the outer
                 ' file (KopieRegistrierung) with this inner copy (KopieRegKopie), and the hardware
                 ' checks also compare both with the values read now. A Wert that fails to decrypt
                 ' yields an empty string here, not an exception.
-                KopieRegKopie = Registrierung_Wrappen(Text_Deserialisieren(KopieRegistrierung.Key.a, Wert))
+                KopieRegKopie = Registrierung_Wrappen(Text_Deserialisieren(KopieRegistrierung.Key.Key, Wert))
                 If KopieRegistrierung.PrüfungKey AndAlso KopieRegKopie.PrüfungKey Then
                     B_KopieRegistrierung_PrüfungKey = True
                 Else
@@ -739,7 +739,7 @@ Namespace c
                 End If
 
                 'Prüfung auf Gleichheit GUID
-                If KopieRegKopie.Key.a = _GUID Then
+                If KopieRegKopie.Key.Key = _GUID Then
                     B_Key_Gleich = True
                 Else
                     Throw New System.Exception("Erste Prüfung des Keys fehlgeschlagen")
