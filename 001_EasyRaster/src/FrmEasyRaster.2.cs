@@ -4,12 +4,6 @@ using System.Resources;
 using Leadtools;
 using Leadtools.WinForms;
 using DevComponents.DotNetBar;
-using FRSec;
-using FRIPConfig;
-using FRIPExport;
-using FRLog;
-using FRBase;
-using FRInfo;
 using EasyRaster.WF;
 
 namespace EasyRaster

@@ -117,7 +117,8 @@ namespace EasyRaster
             }
             try
             {
-                GlobalZoom.Instance.LoadFromXml();
+                // On a fresh machine there is no file yet; the defaults below are used silently.
+                if (System.IO.File.Exists(DataStorage.PathGlobalZoom)) GlobalZoom.Instance.LoadFromXml();
                 // A file that loads but holds no zoom values is treated like a missing file, and
                 // the defaults are used.
                 if (!GlobalZoom.Instance.IsInitialized())
@@ -134,7 +135,7 @@ namespace EasyRaster
             }
             try
             {
-                paperFormats = PaperFormats.LoadFromXml();
+                if (System.IO.File.Exists(DataStorage.PathPaperFormats)) paperFormats = PaperFormats.LoadFromXml();
                 // An empty list of paper formats is replaced by the defaults, so the rest of the
                 // form never works with zero formats.
                 if (paperFormats.Count == 0)
@@ -150,7 +151,7 @@ namespace EasyRaster
             }
             try
             {
-                this.LoadToolBarCommands();
+                if (System.IO.File.Exists(DataStorage.PathToolCommands)) this.LoadToolBarCommands(); else this.InitToolBarCommands();
                 this.InitToolBarShortCuts();
                 this.UpdateToolBarCommandTooltips();
             }
@@ -277,9 +278,9 @@ namespace EasyRaster
         {
             if (e.KeyCode == Keys.Space)
             {
-                if (this.imageControl.InteractiveMode == InteractiveMode.CropOrRectSearch)
+                if (this.imageControl.InteractiveMode == InteractiveMode.CropFrame)
                 {
-                    // In CropOrRectSearch mode, each Space release switches which corner of the
+                    // In CropFrame mode, each Space release switches which corner of the
                     // crop frame follows the mouse directly.
                     this.imageControl.DirectCropFrameRightBottom = !this.imageControl.DirectCropFrameRightBottom;
                 }
@@ -299,6 +300,14 @@ namespace EasyRaster
         }//FrmEasyRaster_KeyUp
 
         #region Datenerfassung
+        /// <summary>
+        /// Ergebnis für EndDataEntry, das den Dialog nur schließt: weder 0 (Workflow beenden) noch 1 (weiter).
+        /// </summary>
+        private static class DataEntryOperation
+        {
+            internal const int Cancel = 2;
+        }
+
         /// <summary>
         /// Start der Datenerfassung
         /// </summary>
@@ -391,7 +400,7 @@ namespace EasyRaster
             // rectangle, because the flag is then cleared.
             if (autoZoomReset)
             {
-                if (e.InteractiveMode == InteractiveMode.Crop || e.InteractiveMode == InteractiveMode.Rect)
+                if (e.InteractiveMode == InteractiveMode.CropFree || e.InteractiveMode == InteractiveMode.GetFrame)
                 {   // Es wurden manuell die Crop-Koordinaten bestimmt oder ein Rechteck mit gedrückter linker Maustaste aufgezogen
                     EditZoomReset();
                     autoZoomReset = false;
@@ -407,6 +416,8 @@ namespace EasyRaster
             }
         }//ucImageControl_InteractiveResult
 
+
+        private delegate void Progress_CallBack(object sender, ProgressEventArgs e);
 
         private void progressBarItem_Progress(object sender, ProgressEventArgs e)
         {
@@ -552,6 +563,7 @@ namespace EasyRaster
             result.WorkflowRepeated += new EventHandler<EventArgs>(this.Workflow_Repeated);
             result.WorkflowSkipping += new EventHandler<EventArgs>(this.Workflow_Skipping);
             result.WorkflowSkipped += new EventHandler<EventArgs>(this.Workflow_Skipped);
+            result.WorkflowFailed += new EventHandler<EventArgs>(this.Workflow_Failed);
             result.WorkStepExecuting += new EventHandler<WorkStepEventArgs>(this.WorkStep_Executing);
             result.WorkStepExecuted += new EventHandler<WorkStepEventArgs>(this.WorkStep_Executed);
             result.WorkStepDone += new EventHandler<WorkStepEventArgs>(this.WorkStep_Done);
@@ -867,58 +879,58 @@ namespace EasyRaster
             {
                 // LoadImage
                 case 1:
-                    result = interactiveMode == InteractiveMode.Generic;
+                    result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // Crop
                 case 2:
-                    result = interactiveMode == InteractiveMode.Generic;
+                    result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // ColorConversion
                 case 3:
 
-                    result = interactiveMode == InteractiveMode.Generic;
+                    result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // Invert
                 case 4:
-                    result = interactiveMode == InteractiveMode.Rect;
+                    result = interactiveMode == InteractiveMode.GetFrame;
                     break;
 
                 // Despeckle
                 case 5:
-                    result = interactiveMode == InteractiveMode.Generic;
+                    result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // Deskew
                 case 6:
-                    result = interactiveMode == InteractiveMode.Generic;
+                    result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // RectSearch
                 case 7:
-                    result = interactiveMode == InteractiveMode.Crop || interactiveMode == InteractiveMode.CropOrRectSearch;
+                    result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.CropFrame;
                     break;
 
                 // CropOrRectSearch
                 case 8:
-                    result = interactiveMode == InteractiveMode.Crop || interactiveMode == InteractiveMode.CropOrRectSearch;
+                    result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.CropFrame;
                     break;
 
                 // RemovePunchedHoles
                 case 9:
-                    result = interactiveMode == InteractiveMode.Generic;
+                    result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // SaveFile
                 case 10:
-                    result = interactiveMode == InteractiveMode.Generic;
+                    result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // DataEntry
                 case 11:
-                    result = interactiveMode == InteractiveMode.Generic;
+                    result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // This throws instead of returning false, so a step type added elsewhere but not

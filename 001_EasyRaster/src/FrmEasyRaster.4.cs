@@ -6,7 +6,6 @@ using DevComponents.DotNetBar;
 using Leadtools;
 using MideNo;
 using EasyRaster.WF;
-using FRCommon;
 
 namespace EasyRaster
 {
@@ -734,8 +733,8 @@ namespace EasyRaster
             saveFileDialog.OverwritePrompt = overwritePrompt;
             saveFileDialog.InitialDirectory = initialDirectory;
             List<ImageFileType> imageFileTypes = new List<ImageFileType>();
-            imageFileTypes.Add(ImageFileType.Targa);
-            imageFileTypes.Add(ImageFileType.Tiff);
+            imageFileTypes.Add(ImageFileType.Jpg);
+            imageFileTypes.Add(ImageFileType.Tif);
             imageFileTypes.Add(ImageFileType.Pdf);
             saveFileDialog.Filter = ImageFiles.GetFileFilter(imageFileTypes.ToArray());
             saveFileDialog.Title = "Bild-Datei speichern";
@@ -809,7 +808,7 @@ namespace EasyRaster
             openFileDialog.InitialDirectory = initialDirectory; ;
             // "All files" comes first, so filter 1 accepts any file and the check below can find
             // unsupported extensions.
-            openFileDialog.Filter = "Alle Dateien (*.*) | *.*|" + ImageFiles.GetFileFilter(new ImageFileType[] { ImageFileType.Targa, ImageFileType.Tiff, ImageFileType.Pdf, ImageFileType.XPS });
+            openFileDialog.Filter = "Alle Dateien (*.*) | *.*|" + ImageFiles.GetFileFilter(new ImageFileType[] { ImageFileType.Jpg, ImageFileType.Tif, ImageFileType.Pdf, ImageFileType.Plt });
             openFileDialog.Title = "Bild-Dateie(n) öffnen";
             if (openFileDialog.ShowDialog(this) == DialogResult.OK)
             {
@@ -1188,7 +1187,7 @@ namespace EasyRaster
             {
                 if (CanEditCropImage())
                 {
-                    imageControl.InteractiveMode = InteractiveMode.Crop;
+                    imageControl.InteractiveMode = InteractiveMode.CropFree;
                     SetStatusLabel(StatusField.InteractiveMode, "Beschneiden");
                     result = true;
                 }

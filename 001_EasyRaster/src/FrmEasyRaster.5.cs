@@ -31,7 +31,7 @@ namespace EasyRaster
 					if (paperFormat != null)
 					{
 						imageControl.ClipSizeMM = paperFormat;
-						imageControl.InteractiveMode = MideNo.InteractiveMode.Clip;
+						imageControl.InteractiveMode = MideNo.InteractiveMode.ClipFrame;
 						SetStatusLabel(FrmEasyRaster.StatusField.InteractiveMode, "Beschneiden mit Rahmen");
 
 						result = true;
@@ -62,7 +62,7 @@ namespace EasyRaster
 				if (CanEditCropImageDIN())
 				{
 					imageControl.ClipSizeDIN = dinFormat;
-					imageControl.InteractiveMode = MideNo.InteractiveMode.Clip;
+					imageControl.InteractiveMode = MideNo.InteractiveMode.ClipFrame;
 					SetStatusLabel(FrmEasyRaster.StatusField.InteractiveMode, "Beschneiden nach DIN");
 
 					result = true;
@@ -90,7 +90,7 @@ namespace EasyRaster
 				if (CanEditCropImageAutoDIN())
 				{
 					imageControl.ClipSizeDIN = imageControl.EstimateDinFormat();
-					imageControl.InteractiveMode = MideNo.InteractiveMode.Clip;
+					imageControl.InteractiveMode = MideNo.InteractiveMode.ClipFrame;
 					SetStatusLabel(FrmEasyRaster.StatusField.InteractiveMode, "Beschneiden nach DIN");
 
 					result = true;
@@ -117,7 +117,7 @@ namespace EasyRaster
 				if (CanEditCropImageAutoMM())
 				{
 					imageControl.ClipSizeMM = imageControl.EstimatePaperFormat(paperFormats.ToArray());
-					imageControl.InteractiveMode = MideNo.InteractiveMode.Clip;
+					imageControl.InteractiveMode = MideNo.InteractiveMode.ClipFrame;
 					SetStatusLabel(FrmEasyRaster.StatusField.InteractiveMode, "Beschneiden mit Rahmen");
 
 					result = true;
@@ -183,7 +183,7 @@ namespace EasyRaster
 			{
 				if (CanEditDeskewImage())
 				{
-					imageControl.InteractiveMode = MideNo.InteractiveMode.Deskew;
+					imageControl.InteractiveMode = MideNo.InteractiveMode.Rotate;
 					SetStatusLabel(FrmEasyRaster.StatusField.InteractiveMode, "Ausrichten");
 
 					result = true;
@@ -793,7 +793,7 @@ namespace EasyRaster
 		/// </summary>
 		private DinFormat GetSelectedDinFormat()
 		{
-			DinFormat result = DinFormat.A4;
+			DinFormat result = DinFormat.DinA4;
 
 			for (int i = 0; i < buttonItemCropDIN.SubItems.Count; i++)
 			{
@@ -1025,6 +1025,11 @@ namespace EasyRaster
 				imageControl.ZoomValue = (double)sliderItemZoom.Value;
 			}
 		}
+
+		/// <summary>
+		/// Die Felder der Statusleiste, siehe GetStatusLabel.
+		/// </summary>
+		internal enum StatusField { InteractiveMode, WorkingMode, WorkflowStatus }
 
 		private void ClearStatusLabels()
 		{

@@ -8,9 +8,6 @@ using Leadtools.ImageProcessing;
 using Leadtools.Codecs;
 using Leadtools.WinForms;
 using DevComponents.DotNetBar;
-using DevComponents.DotNetBar.SuperGrid;
-using DevComponents.DotNetBar.SuperGrid.Style;
-using FReg = JalroRio.FRSettings;
 
 namespace EasyRaster
 {
@@ -27,13 +24,13 @@ namespace EasyRaster
             System.Drawing.Image img = null;
             switch (workStep.TypeId)
             {
-                case EasyRaster.WF.GeneralWorkStep.Load:
+                case EasyRaster.WF.WorkSteps.TypeIdFileSelection:
                     img = EasyRaster.Properties.Resources.Load;
                     break;
-                case EasyRaster.WF.GeneralWorkStep.Rasterize:
+                case EasyRaster.WF.WorkSteps.TypeIdRasterize:
                     img = EasyRaster.Properties.Resources.Rasterize;
                     break;
-                case EasyRaster.WF.GeneralWorkStep.Rotate:
+                case EasyRaster.WF.WorkSteps.TypeIdRotate:
                     // A step with this TypeId must be a Rotate instance; otherwise the cast yields
                     // null and reading its properties throws.
                     EasyRaster.WF.Rotate rotate = workStep as EasyRaster.WF.Rotate;
@@ -50,7 +47,7 @@ namespace EasyRaster
 						if (rotate.RotateTypeAuto == EasyRaster.WF.RotateType.Rotate270) { img = EasyRaster.Properties.Resources.Rotate270; }
 					}
                     break;
-                case EasyRaster.WF.GeneralWorkStep.Deskew:
+                case EasyRaster.WF.WorkSteps.TypeIdDeskew:
                     EasyRaster.WF.Deskew deskew = workStep as EasyRaster.WF.Deskew;
                     if (deskew.AutoDeskew) 
                     {
@@ -61,19 +58,19 @@ namespace EasyRaster
 						img = EasyRaster.Properties.Resources.Deskew;
 					}
                     break;
-                case EasyRaster.WF.GeneralWorkStep.Despeckle:
+                case EasyRaster.WF.WorkSteps.TypeIdDespeckle:
                     img = EasyRaster.Properties.Resources.Despeckle3x3;
                     break;
-                case EasyRaster.WF.GeneralWorkStep.Flip:
+                case EasyRaster.WF.WorkSteps.TypeIdFlip:
                     img = EasyRaster.Properties.Resources.FlipH;
                     break;
                 // The old crop step reuses the pick-point crop icon.
-                case EasyRaster.WF.GeneralWorkStep.CropOld:
+                case EasyRaster.WF.WorkSteps.TypeIdPreCrop:
                     img = EasyRaster.Properties.Resources.Crop;
                     break;
                 // Later checks override earlier ones, so UseFrame wins over UseAutoFrame, which
                 // wins over UsePickPoints. If none is set, the method returns null.
-                case EasyRaster.WF.GeneralWorkStep.Crop:
+                case EasyRaster.WF.WorkSteps.TypeIdCrop:
                     EasyRaster.WF.Crop crop = workStep as EasyRaster.WF.Crop;
                     if (crop.UsePickPoints)
                     {
@@ -88,16 +85,16 @@ namespace EasyRaster
                         img = EasyRaster.Properties.Resources.CropFrame;
                     }
                     break;
-                case EasyRaster.WF.GeneralWorkStep.DataEntry:
+                case EasyRaster.WF.WorkSteps.TypeIdDataEntry:
                     img = EasyRaster.Properties.Resources.DataEntry;
                     break;
-                case EasyRaster.WF.GeneralWorkStep.Print:
+                case EasyRaster.WF.WorkSteps.TypeIdPrint:
                     img = EasyRaster.Properties.Resources.Print;
                     break;
-                case EasyRaster.WF.GeneralWorkStep.Save:
+                case EasyRaster.WF.WorkSteps.TypeIdConfirm:
                     img = EasyRaster.Properties.Resources.OK;
                     break;
-                case EasyRaster.WF.GeneralWorkStep.Empty:
+                case EasyRaster.WF.WorkSteps.TypeIdRecognize:
                     img = EasyRaster.Properties.Resources.Workflow;
                     break;
                 default:

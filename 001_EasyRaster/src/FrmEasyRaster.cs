@@ -275,14 +275,14 @@ namespace EasyRaster
         {
             // Funktion ScaleImage: Skalierung auf DPI oder DINFormat oder Faktor
             // Befüllen der Comboboxen comboBoxItemScaleImageDIN und comboBoxItemScaleImageDPI
-            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DINA0));
-            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DINA1));
-            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DINA2));
-            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DINA3));
-            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DINA4));
-            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DINA5));
-            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DINA6));
-            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DINA7));
+            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DinA0));
+            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DinA1));
+            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DinA2));
+            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DinA3));
+            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DinA4));
+            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DinA5));
+            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DinA6));
+            this.comboBoxItemScaleImageDIN.Items.Add(EnumHelper.DinFormatToString(DinFormat.DinA7));
             foreach (int dpi in Rasterize.CommonDPIs)
             {
                 // DPI entries are stored as boxed int, so code reading the selected item must
@@ -312,7 +312,7 @@ namespace EasyRaster
             this.buttonItemCropDIN.SubItems.Clear();             
             
             // Cropping offers only A0 to A5, while the scale list above goes up to A7.
-            foreach (DinFormat format in new DinFormat[] { DinFormat.DINA0, DinFormat.DINA1, DinFormat.DINA2, DinFormat.DINA3, DinFormat.DINA4, DinFormat.DINA5 })
+            foreach (DinFormat format in new DinFormat[] { DinFormat.DinA0, DinFormat.DinA1, DinFormat.DinA2, DinFormat.DinA3, DinFormat.DinA4, DinFormat.DinA5 })
             {
                 // The item name comes from the enum name, e.g. "buttonItemDINFrameDINA4". Tag
                 // carries the format, so the single shared click handler can tell the items apart.
@@ -320,7 +320,7 @@ namespace EasyRaster
                 buttonItem.Tag = format;
                 buttonItem.Click += new EventHandler(buttonItemCropDINA_Click);
                 // Exactly one item starts checked, A4.
-                buttonItem.Checked = (format == DinFormat.DINA4);
+                buttonItem.Checked = (format == DinFormat.DinA4);
                 buttonItemCropDIN.SubItems.Add(buttonItem);
             }
             // Befüllen der Combobox für die Themenfarben

@@ -2,7 +2,6 @@ using System;
 using System.Diagnostics.CodeAnalysis;
 using System.Windows.Forms;
 using EasyRaster.WF;
-using FR.Win32.Utilities;
 
 namespace EasyRaster.UI
 {

@@ -14,6 +14,14 @@ namespace EasyRaster.WF {
   [Serializable]
   public class DataEntry: WorkStepBase, IWorkStep {
 
+    /// <summary>
+    /// Ergebnis der Datenerfassung für EndDataEntry: 1 = bestätigt, 0 = abgebrochen.
+    /// </summary>
+    public static class MoveDirectionResult {
+      public const int Ok = 1;
+      public const int Cancel = 0;
+    }
+
     #region AutoCompleteValue spezifisch
 
     private Guid workflowId = Guid.Empty;

@@ -75,7 +75,7 @@ namespace EasyRaster.WF
 		/// </summary>
 		/// <param name="enumValue">Enum-Element</param>
 		/// <returns>Kennung</returns>
-		internal static string EnumToString (Enum enumValue)
+		internal static string EnumToString (this Enum enumValue)
 		{
 			// Known types map to German display text; any other enum falls back to its member
 			// name.
@@ -116,21 +116,21 @@ namespace EasyRaster.WF
 				// the round trip works only for A0 to A7.
 				case MideNo.DinFormat.Oversized:
 					return "Oversized";
-				case MideNo.DinFormat.DIN_A0:
+				case MideNo.DinFormat.DinA0:
 					return "DIN A0";
-				case MideNo.DinFormat.DIN_A1:
+				case MideNo.DinFormat.DinA1:
 					return "DIN A1";
-				case MideNo.DinFormat.DIN_A2:
+				case MideNo.DinFormat.DinA2:
 					return "DIN A2";
-				case MideNo.DinFormat.DIN_A3:
+				case MideNo.DinFormat.DinA3:
 					return "DIN A3";
-				case MideNo.DinFormat.DIN_A4:
+				case MideNo.DinFormat.DinA4:
 					return "DIN A4";
-				case MideNo.DinFormat.DIN_A5:
+				case MideNo.DinFormat.DinA5:
 					return "DIN A5";
-				case MideNo.DinFormat.DIN_A6:
+				case MideNo.DinFormat.DinA6:
 					return "DIN A6";
-				case MideNo.DinFormat.DIN_A7:
+				case MideNo.DinFormat.DinA7:
 					return "DIN A7";
 			}
 
@@ -150,21 +150,21 @@ namespace EasyRaster.WF
 			switch (str)
 			{
 				case "DIN A0":
-					return MideNo.DinFormat.DIN_A0;
+					return MideNo.DinFormat.DinA0;
 				case "DIN A1":
-					return MideNo.DinFormat.DIN_A1;
+					return MideNo.DinFormat.DinA1;
 				case "DIN A2":
-					return MideNo.DinFormat.DIN_A2;
+					return MideNo.DinFormat.DinA2;
 				case "DIN A3":
-					return MideNo.DinFormat.DIN_A3;
+					return MideNo.DinFormat.DinA3;
 				case "DIN A4":
-					return MideNo.DinFormat.DIN_A4;
+					return MideNo.DinFormat.DinA4;
 				case "DIN A5":
-					return MideNo.DinFormat.DIN_A5;
+					return MideNo.DinFormat.DinA5;
 				case "DIN A6":
-					return MideNo.DinFormat.DIN_A6;
+					return MideNo.DinFormat.DinA6;
 				case "DIN A7":
-					return MideNo.DinFormat.DIN_A7;
+					return MideNo.DinFormat.DinA7;
 			}
 			
 			throw new ArgumentException ("Umwandlung von Zeichenkette in DinFormat nicht möglich!", "EnumHelper.StringToDinFormat.s: " + str);
@@ -245,7 +245,7 @@ namespace EasyRaster.WF
 		/// </summary>
 		/// <param name="pickPoint">PickPoint</param>
 		/// <returns>ZoomRegion</returns>
-		public static ZoomRegion ToZoomRegion (PickPoint pickPoint)
+		public static ZoomRegion ToZoomRegion (this PickPoint pickPoint)
 		{
 			switch (pickPoint)
 			{

@@ -40,14 +40,14 @@ namespace EasyRaster.WF {
     public void InitDefault() {
       Clear();
 
-      Add(new PaperFormat(DinFormat.A0));
-      Add(new PaperFormat(DinFormat.A1));
-      Add(new PaperFormat(DinFormat.A2));
-      Add(new PaperFormat(DinFormat.A3));
-      Add(new PaperFormat(DinFormat.A4));
-      Add(new PaperFormat(DinFormat.A5));
-      Add(new PaperFormat(DinFormat.A6));
-      Add(new PaperFormat(DinFormat.A7));
+      Add(new PaperFormat(DinFormat.DinA0));
+      Add(new PaperFormat(DinFormat.DinA1));
+      Add(new PaperFormat(DinFormat.DinA2));
+      Add(new PaperFormat(DinFormat.DinA3));
+      Add(new PaperFormat(DinFormat.DinA4));
+      Add(new PaperFormat(DinFormat.DinA5));
+      Add(new PaperFormat(DinFormat.DinA6));
+      Add(new PaperFormat(DinFormat.DinA7));
     }
 
     public int Count {

@@ -264,11 +264,11 @@ namespace EasyRaster.WF
 
 						switch (al)
 						{
-							case MideNo.Alignment.LANDSCAPE:
+							case MideNo.Alignment.Landscape:
 								rt = rs.RotateTypeLandscape;
 								break;
 
-							case MideNo.Alignment.PORTRAIT:
+							case MideNo.Alignment.Portrait:
 								rt = rs.RotateTypePortrait;
 								break;
 						}

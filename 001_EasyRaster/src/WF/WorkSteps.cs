@@ -5,7 +5,6 @@ using Leadtools.Codecs;
 using Leadtools.ImageProcessing;
 using Leadtools.ImageProcessing.Color;
 
-using EasyRaster.WF.Properties;
 
 namespace EasyRaster.WF
 {
@@ -65,7 +64,7 @@ namespace EasyRaster.WF
         {
             get
             {
-                return (int)WorkStepEnum.Deskew;
+                return WorkSteps.TypeIdDeskew;
             }
         }
 
@@ -332,7 +331,7 @@ namespace EasyRaster.WF
         {
             get
             {
-                return (int)WorkStepEnum.Despeckle;
+                return WorkSteps.TypeIdDespeckle;
             }
         }
 
@@ -537,7 +536,7 @@ namespace EasyRaster.WF
         {
             get
             {
-                return (int)WorkStepEnum.Crop;
+                return WorkSteps.TypeIdCrop;
             }
         }
 
