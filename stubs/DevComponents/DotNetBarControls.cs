@@ -16,9 +16,9 @@ namespace DevComponents.DotNetBar.Controls
 
         public GroupPanel()
         {
-            content = new Panel { Dock = DockStyle.Fill, BackColor = Color.Transparent };
-            Padding = new Padding(1, TitleHeight, 1, 1);
+            content = new Panel { BackColor = Color.Transparent };
             Controls.Add(content);
+            PlaceContent();
             SetStyle(ControlStyles.OptimizedDoubleBuffer | ControlStyles.ResizeRedraw | ControlStyles.SupportsTransparentBackColor, true);
         }
 
@@ -34,6 +34,11 @@ namespace DevComponents.DotNetBar.Controls
             get => content?.AutoScroll ?? false;
             set { if (content != null) content.AutoScroll = value; }
         }
+
+        // Sized at once (not docked), so that children anchored during a suspended layout keep their places.
+        void PlaceContent() => content?.SetBounds(1, TitleHeight, Math.Max(0, Width - 2), Math.Max(0, Height - TitleHeight - 1));
+
+        protected override void OnSizeChanged(EventArgs e) { base.OnSizeChanged(e); PlaceContent(); }
 
         protected override ControlCollection CreateControlsInstance() => new ContentCollection(this);
 
