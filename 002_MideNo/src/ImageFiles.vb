@@ -89,8 +89,8 @@ Public NotInheritable Class ImageFiles
     ''' Row order matters, because FindImageFileInfo returns the first row whose RasterImageFormat
     ''' matches. RasterImageFormat.ExifJpeg appears in both the JPEG EXIF and the JPEG422 EXIF rows.
     ''' A lookup by ExifJpeg therefore always returns the JPEG EXIF row, its name and
-    ''' ImageFormat.JpegExif. ImageFormat is distinct in every row, so GetRasterImageFormat finds
-    ''' exactly one row.
+    ''' ImageFormat.ExifJpeg. ImageFormat.ExifJpeg422 shares the value 98 and its row also gives
+    ''' RasterImageFormat.ExifJpeg, so GetRasterImageFormat finds one result for every value.
     ''' </summary>
     Private Shared ImageFileInfos() As ImageFileInfo = New ImageFileInfo() { _
         New ImageFileInfo(ImageFileType.Tif, _
@@ -122,28 +122,28 @@ Public NotInheritable Class ImageFiles
                           New Integer() {8, 24} _
                           ), _
         New ImageFileInfo(ImageFileType.Tif, _
-                          ImageFormat.TifCCITT, _
+                          ImageFormat.Ccitt, _
                           RasterImageFormat.Ccitt, _
                           "TIFF CCITT", _
                           False, _
                           New Integer() {1} _
                           ), _
         New ImageFileInfo(ImageFileType.Tif, _
-                          ImageFormat.TifCCITTGroup31, _
+                          ImageFormat.CcittGroup31Dim, _
                           RasterImageFormat.CcittGroup31Dim, _
                           "TIFF CCITT G31", _
                           False, _
                           New Integer() {1} _
                           ), _
         New ImageFileInfo(ImageFileType.Tif, _
-                          ImageFormat.TifCCITTGroup32, _
+                          ImageFormat.CcittGroup32Dim, _
                           RasterImageFormat.CcittGroup32Dim, _
                           "TIFF CCITT G32", _
                           False, _
                           New Integer() {1} _
                           ), _
         New ImageFileInfo(ImageFileType.Tif, _
-                          ImageFormat.TifCCITTGroup4, _
+                          ImageFormat.CcittGroup4, _
                           RasterImageFormat.CcittGroup4, _
                           "TIFF CCITT G4", _
                           False, _
@@ -192,77 +192,77 @@ Public NotInheritable Class ImageFiles
                           New Integer() {24} _
                           ), _
         New ImageFileInfo(ImageFileType.Jpg, _
-                          ImageFormat.JpegExif, _
+                          ImageFormat.ExifJpeg, _
                           RasterImageFormat.ExifJpeg, _
                           "JPEG EXIF", _
                           True, _
                           New Integer() {24} _
                           ), _
         New ImageFileInfo(ImageFileType.Jpg, _
-                          ImageFormat.JpegExif422, _
+                          ImageFormat.ExifJpeg422, _
                           RasterImageFormat.ExifJpeg, _
                           "JPEG422 EXIF", _
                           True, _
                           New Integer() {24} _
                           ), _
         New ImageFileInfo(ImageFileType.Jpg, _
-                          ImageFormat.JpegExif411, _
+                          ImageFormat.ExifJpeg411, _
                           RasterImageFormat.ExifJpeg411, _
                           "JPEG411 EXIF", _
                           True, _
                           New Integer() {24} _
                           ), _
         New ImageFileInfo(ImageFileType.Pdf, _
-                          ImageFormat.PdfRaw, _
+                          ImageFormat.RasPdf, _
                           RasterImageFormat.RasPdf, _
                           "PDF RAW", _
                           False, _
                           New Integer() {1, 2, 4, 8, 24} _
                           ), _
         New ImageFileInfo(ImageFileType.Pdf, _
-                          ImageFormat.PdfG31, _
+                          ImageFormat.RasPdfG31Dim, _
                           RasterImageFormat.RasPdfG31Dim, _
                           "PDF G31", _
                           False, _
                           New Integer() {1} _
                           ), _
         New ImageFileInfo(ImageFileType.Pdf, _
-                          ImageFormat.PdfG32, _
+                          ImageFormat.RasPdfG32Dim, _
                           RasterImageFormat.RasPdfG32Dim, _
                           "PDF G32", _
                           False, _
                           New Integer() {1} _
                           ), _
         New ImageFileInfo(ImageFileType.Pdf, _
-                          ImageFormat.PdfG4, _
+                          ImageFormat.RasPdfG4, _
                           RasterImageFormat.RasPdfG4, _
                           "PDF G4", _
                           False, _
                           New Integer() {1} _
                           ), _
         New ImageFileInfo(ImageFileType.Pdf, _
-                          ImageFormat.PdfJPeg, _
+                          ImageFormat.RasPdfJpeg, _
                           RasterImageFormat.RasPdfJpeg, _
                           "PDF JPEG", _
                           True, _
                           New Integer() {8, 24} _
                           ), _
         New ImageFileInfo(ImageFileType.Pdf, _
-                          ImageFormat.PdfJPeg422, _
+                          ImageFormat.RasPdfJpeg422, _
                           RasterImageFormat.RasPdfJpeg422, _
                           "PDF JPEG422", _
                           True, _
                           New Integer() {24} _
                           ), _
         New ImageFileInfo(ImageFileType.Pdf, _
-                          ImageFormat.PdfJPeg411, _
+                          ImageFormat.RasPdfJpeg411, _
                           RasterImageFormat.RasPdfJpeg411, _
                           "PDF JPEG411", _
                           True, _
                           New Integer() {24} _
                           ), _
         New ImageFileInfo(ImageFileType.Pdf, _
-                          ImageFormat.PdfLZW, _
+                          ImageFormat.RasPdfLzw, _
                           RasterImageFormat.RasPdfLzw, _
                           "PDF LZW", _
                           False, _

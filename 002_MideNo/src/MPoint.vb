@@ -15,6 +15,10 @@ Partial Public Class MPoint
         _Point = point
     End Sub
 
+    Public Sub New(ByVal x As Integer, ByVal y As Integer)
+        _Point = New Point(x, y)
+    End Sub
+
     Public Sub New(ByVal size As MSize)
         If size Is Nothing Then
             Throw New ArgumentNullException("size")

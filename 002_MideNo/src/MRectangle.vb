@@ -22,6 +22,23 @@ Partial Public Class MRectangle
         _Rectangle = rectangle
     End Sub
 
+    Public Sub New(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer)
+        _Rectangle = New Rectangle(x, y, width, height)
+    End Sub
+
+    Public Sub New(ByVal location As Point, ByVal size As Size)
+        _Rectangle = New Rectangle(location, size)
+    End Sub
+
+    ''' <summary>
+    ''' Nothing for either argument throws ArgumentNullException.
+    ''' </summary>
+    Public Sub New(ByVal location As MPoint, ByVal size As MSize)
+        If location Is Nothing Then Throw New ArgumentNullException("location")
+        If size Is Nothing Then Throw New ArgumentNullException("size")
+        _Rectangle = New Rectangle(location.ToPoint, size.ToSize)
+    End Sub
+
 #Region " Properties "
 
     Public Property Height() As Integer

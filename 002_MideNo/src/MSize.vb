@@ -15,6 +15,10 @@ Public Class MSize
         _Size = New System.Drawing.Size
     End Sub
 
+    Public Sub New(ByVal width As Integer, ByVal height As Integer)
+        _Size = New System.Drawing.Size(width, height)
+    End Sub
+
     Public Sub New(ByVal size As System.Drawing.Size)
         _Size = size
     End Sub
