@@ -310,6 +310,20 @@ Public Class ImageControlTests
     End Sub
 
     <Fact>
+    Public Sub Progress_CancelLeavesTheImageUnchanged()
+        Load(Page(300, 200, 300))
+        Dim reported = False
+        AddHandler _Control.Progress, Sub(s, e)
+                                          reported = True
+                                          e.Cancel = True
+                                      End Sub
+        _Control.Rotate90()
+
+        Assert.True(reported)
+        Assert.Equal(300, _Control.ImageInfo.Width)
+    End Sub
+
+    <Fact>
     Public Sub LoadImage_UnknownFile_Throws()
         Dim file = Path.Combine(_Dir, "note.tif")
         System.IO.File.WriteAllText(file, "no image")
