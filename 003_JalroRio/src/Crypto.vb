@@ -22,7 +22,7 @@ Public Class clsCryptographer
     Public Sub New(ByVal pSymmetricAlgorithm As SymmetricAlgorithm, ByVal Key As c.Wert)
         mSymmetricAlgorithm = pSymmetricAlgorithm
         mSymmetricAlgorithm.Key = Key.b
-        mSymmetricAlgorithm.IV = iv
+        mSymmetricAlgorithm.IV = iv.Take(mSymmetricAlgorithm.BlockSize \ 8).ToArray
     End Sub
 
     Public Function Encrypt(ByVal data As String) As String Implements i.ICryptographer.Encrypt

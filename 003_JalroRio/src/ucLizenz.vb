@@ -86,9 +86,9 @@ Public Class ucLizenz
         With Me._Lizenz
             ' The registration date must be set before the check box, because the CheckedChanged
             ' handler derives the expiry from it.
-            Call Datum_Setzen(Me.dtpDatumGültigkeit, .DatumGültigkeit)
             Call Datum_Setzen(Me.dtpDatumRegistrierung, .DatumRegistrierung)
             Me.chkTestversion.Checked = .Testversion
+            Call Datum_Setzen(Me.dtpDatumGültigkeit, .DatumGültigkeit)
             Me.txtProdukt.Text = .Produkt
             Me.txtVersion.Text = .Version
             Me.txtVersionKurz.Text = .VersionKurz

@@ -14,7 +14,7 @@ Public Class Config
 
     Public Shared Function Erzeugen(Text As String, Config As Dictionary(Of String, String)) As Dictionary(Of String, String)
 
-        For Each Zeile As String In Text.Split(vbCr)
+        For Each Zeile As String In Text.Replace(vbLf, vbCr).Split(vbCr)
             If Zeile.StartsWith("'") OrElse Zeile.StartsWith("#") OrElse Zeile.StartsWith("/") Then Continue For
             ' Lines without "=" or with nothing after the first "=" are skipped, so an empty value
             ' never replaces an existing one.
