@@ -161,7 +161,7 @@ namespace EasyRaster.UI
 
         {
             var validator = sender as CustomValidator;
-            var textBox = e.ControlToValidate as TextBoxX;
+            var textBox = e.ControlToValidate as DevComponents.DotNetBar.Controls.TextBoxX;
             DataField dataField = currentDataField;
 
             var s = textBox.Text;
