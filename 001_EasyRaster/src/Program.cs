@@ -13,11 +13,18 @@ namespace EasyRaster {
 		static void Main() {
 			Application.EnableVisualStyles();
 			Application.SetCompatibleTextRenderingDefault(false);
+			Application.Run(CreateMainForm());
+		}
+
+		/// <summary>
+		/// Prüft die Lizenz, legt den Datenordner an und erzeugt das Hauptfenster.
+		/// </summary>
+		internal static FrmEasyRaster CreateMainForm() {
 			CheckLicense();
 			// Zoom-Einstellungen, Papierformate, Werkzeuge und Workflows werden in diesem Ordner
 			// geladen und gespeichert.
 			Directory.CreateDirectory(DataStorage.DataDirectory);
-			Application.Run(new FrmEasyRaster());
+			return new FrmEasyRaster();
 		}
 
 		/// <summary>
