@@ -199,7 +199,7 @@ namespace DevComponents.DotNetBar
             AutoSize = true;
             AutoSizeMode = AutoSizeMode.GrowAndShrink;
             TextImageRelation = TextImageRelation.ImageBeforeText;
-            Padding = new Padding(2);
+            Padding = new Padding(1);
             TabStop = false;
         }
 
@@ -279,7 +279,21 @@ namespace DevComponents.DotNetBar
             button.Image = image == null || imageFixedSize.IsEmpty ? image : new Bitmap(image, imageFixedSize);
 
         eImagePosition imagePosition;
-        public eImagePosition ImagePosition { get => imagePosition; set { imagePosition = value; ApplyLayout(); } }
+        public eImagePosition ImagePosition { get => imagePosition; set { imagePosition = value; ApplyLayout(); Text = Text; } }
+
+        /// <summary>Under a top image a long text goes on two lines, broken at the space nearest its middle.</summary>
+        public override string Text
+        {
+            get => base.Text;
+            set
+            {
+                base.Text = value;
+                if (imagePosition != eImagePosition.Top || value == null || value.Length <= 12 || value.Contains("\n")) return;
+                int mid = value.Length / 2, left = value.LastIndexOf(' ', mid), right = value.IndexOf(' ', mid);
+                int cut = left < 0 ? right : right < 0 || mid - left <= right - mid ? left : right;
+                if (cut > 0) button.Text = value.Substring(0, cut) + "\n" + value.Substring(cut + 1);
+            }
+        }
 
         public Size FixedSize
         {
