@@ -57,5 +57,3 @@ namespace DevComponents.Editors
 }
 
 // FrmDataEntry.cs and FrmEasyRaster.6.cs import these namespaces without using a type from them.
-namespace DevComponents.DotNetBar.SuperGrid { internal static class NamespaceMarker { } }
-namespace DevComponents.DotNetBar.SuperGrid.Style { internal static class NamespaceMarker { } }
