@@ -55,5 +55,3 @@ namespace DevComponents.Editors
         public override string ToString() => Text;
     }
 }
-
-// FrmDataEntry.cs and FrmEasyRaster.6.cs import these namespaces without using a type from them.
