@@ -893,9 +893,9 @@ namespace EasyRaster
                     result = interactiveMode == InteractiveMode.None;
                     break;
 
-                // Invert
+                // Deskew (zwei Punkte)
                 case 4:
-                    result = interactiveMode == InteractiveMode.GetFrame;
+                    result = interactiveMode == InteractiveMode.Rotate;
                     break;
 
                 // Despeckle
@@ -903,19 +903,19 @@ namespace EasyRaster
                     result = interactiveMode == InteractiveMode.None;
                     break;
 
-                // Deskew
+                // Flip
                 case 6:
                     result = interactiveMode == InteractiveMode.None;
                     break;
 
-                // RectSearch
+                // PreCrop
                 case 7:
-                    result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.CropFrame;
+                    result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.ClipFrame;
                     break;
 
-                // CropOrRectSearch
+                // Crop (Punkte oder Rahmen)
                 case 8:
-                    result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.CropFrame;
+                    result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.ClipFrame;
                     break;
 
                 // RemovePunchedHoles

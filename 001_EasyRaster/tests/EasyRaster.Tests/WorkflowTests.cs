@@ -1,0 +1,272 @@
+using System;
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.Drawing;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using DevComponents.DotNetBar;
+using EasyRaster.UI;
+using EasyRaster.WF;
+using Leadtools;
+using Leadtools.Codecs;
+using Leadtools.Drawing;
+using Leadtools.WinForms;
+using DevComponents.DotNetBar.Controls;
+using MideNo;
+using Xunit;
+
+namespace EasyRaster.Tests
+{
+    /// <summary>
+    /// Workflows as the user builds and runs them: the workflow manager and configurator, the
+    /// step dialogs, and runs in the main window on images the tests make. The data folder is
+    /// moved aside for each test and put back after; modal dialogs are answered from a timer
+    /// (in queue order; an unexpected one is closed and its text kept).
+    /// </summary>
+    public class WorkflowTests : IDisposable
+    {
+        private const BindingFlags Any = BindingFlags.Instance | BindingFlags.Static | BindingFlags.Public | BindingFlags.NonPublic;
+        private readonly string backup = DataStorage.DataDirectory + ".test-" + Guid.NewGuid().ToString("N");
+        private readonly string dir = Path.Combine(Path.GetTempPath(), "easyraster-wftest-" + Guid.NewGuid().ToString("N"));
+        private readonly List<string> messages = new List<string>();
+        private readonly Queue<Action<Form>> answers = new Queue<Action<Form>>();
+        private readonly HashSet<Form> seen = new HashSet<Form>();
+        private readonly Timer timer = new Timer { Interval = 50 };
+        private FrmEasyRaster form;
+
+        public WorkflowTests()
+        {
+            if (Directory.Exists(DataStorage.DataDirectory))
+                Directory.Move(DataStorage.DataDirectory, backup);
+            Directory.CreateDirectory(dir);
+            timer.Tick += (s, e) =>
+            {
+                foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal && f.Visible && seen.Add(f)).ToList())
+                {
+                    Log("modal " + f.GetType().Name + " " + MessageText(f));
+                    if (answers.Count > 0)
+                        answers.Dequeue()(f);
+                    else
+                    {
+                        messages.Add(MessageText(f));
+                        f.Close();
+                    }
+                }
+            };
+            timer.Start();
+            form = Program.CreateMainForm();
+            form.Show();
+            Application.DoEvents();
+        }
+
+        public void Dispose()
+        {
+            if (form != null && !form.IsDisposed)
+            {
+                if (form.Workflow != null && form.Workflow.WorkflowStatus != WorkflowStatus.Stopped)
+                    Call(Get<WorkflowController>(form, "workflowController"), "WorkflowStop");
+                form.Close();
+                form.Dispose();
+            }
+            timer.Dispose();
+            if (Directory.Exists(DataStorage.DataDirectory))
+                Directory.Delete(DataStorage.DataDirectory, true);
+            if (Directory.Exists(backup))
+                Directory.Move(backup, DataStorage.DataDirectory);
+            Directory.Delete(dir, true);
+        }
+
+        #region Helpers
+
+        internal static void Log(string s) { File.AppendAllText("/tmp/wftest.log", DateTime.Now.ToString("HH:mm:ss.fff ") + s + "\n"); }
+
+        private static string MessageText(Form f)
+        {
+            FieldInfo text = f.GetType().GetField("msgbox_text", Any);
+            return text != null ? (string)text.GetValue(f) : f.Text;
+        }
+
+        private static T Get<T>(object o, string field)
+        {
+            return (T)o.GetType().GetField(field, Any).GetValue(o);
+        }
+
+        private static void Call(object o, string method, params object[] args)
+        {
+            o.GetType().GetMethod(method, Any).Invoke(o, args);
+        }
+
+        private static IEnumerable<Control> All(Control control)
+        {
+            return control.Controls.Cast<Control>().SelectMany(c => new[] { c }.Concat(All(c)));
+        }
+
+        private ImageControl Image { get { return Get<ImageControl>(form, "imageControl"); } }
+
+        /// <summary>Clicks a ribbon item of the main window.</summary>
+        private void Click(string item)
+        {
+            typeof(BaseItem).GetMethod("RaiseClick", Any).Invoke(Get<BaseItem>(form, item), null);
+            Application.DoEvents();
+        }
+
+        /// <summary>Clicks a button of a dialog, as the user does.</summary>
+        private static void Press(Form f, string button)
+        {
+            Get<Button>(f, button).PerformClick();
+        }
+
+        /// <summary>Pumps messages until the condition holds (or fails after 20 s).</summary>
+        private static void Until(Func<bool> done)
+        {
+            Stopwatch watch = Stopwatch.StartNew();
+            while (!done())
+            {
+                Assert.True(watch.ElapsedMilliseconds < 20000, "timeout");
+                if (watch.ElapsedMilliseconds % 500 < 6) Log("until " + String.Join(",", Application.OpenForms.Cast<Form>().Select(f => f.GetType().Name + ":" + f.Text)) + " " + (FrmEasyRaster.Instance != null && FrmEasyRaster.Instance.Workflow != null ? FrmEasyRaster.Instance.Workflow.WorkflowStatus + " " + FrmEasyRaster.Instance.Workflow.NextWorkStep : ""));
+                Application.DoEvents();
+                System.Threading.Thread.Sleep(5);
+            }
+        }
+
+        /// <summary>Answers the next file dialog with the given names in its folder.</summary>
+        private void AnswerFileDialog(params string[] paths)
+        {
+            answers.Enqueue(f =>
+            {
+                List<Control> all = All(f).ToList();
+                all.OfType<ComboBox>().First(c => c.DropDownStyle == ComboBoxStyle.DropDown).Text =
+                    paths.Length == 1 ? paths[0] : String.Join(" ", paths.Select(p => "\"" + p + "\""));
+                all.OfType<Button>().First(b => b.Text.Contains("Open") || b.Text.Contains("Save") || b.Text.Contains("ffnen") || b.Text.Contains("Speichern")).PerformClick();
+            });
+        }
+
+        /// <summary>Drags with the left mouse button in the viewer between two image points
+        /// (the second is placed after the press, which may zoom to the second pick point).</summary>
+        private void Drag(Point from, Point to)
+        {
+            RasterImageViewer viewer = Image.Controls.OfType<RasterImageViewer>().Single();
+            Point a = viewer.ImageToViewerPoint(from, false);
+            Raise(viewer, "OnMouseEnter", EventArgs.Empty);
+            Raise(viewer, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, a.X, a.Y, 0));
+            Point b = viewer.ImageToViewerPoint(to, false);
+            Raise(viewer, "OnMouseMove", new MouseEventArgs(MouseButtons.Left, 0, b.X, b.Y, 0));
+            Raise(viewer, "OnMouseUp", new MouseEventArgs(MouseButtons.Left, 1, b.X, b.Y, 0));
+            Application.DoEvents();
+        }
+
+        private static void Raise(Control control, string method, EventArgs e)
+        {
+            typeof(Control).GetMethod(method, Any, null, new[] { e is MouseEventArgs ? typeof(MouseEventArgs) : typeof(EventArgs) }, null).Invoke(control, new object[] { e });
+        }
+
+        /// <summary>A white bilevel page with a black block and a few specks, as a G4 TIFF.</summary>
+        private string MakeImage(string folder, string name, int width = 300, int height = 200)
+        {
+            Directory.CreateDirectory(folder);
+            string file = Path.Combine(folder, name);
+            using (Bitmap b = new Bitmap(width, height))
+            {
+                b.SetResolution(100, 100);
+                using (Graphics g = Graphics.FromImage(b))
+                {
+                    g.Clear(Color.White);
+                    g.FillRectangle(Brushes.Black, width / 4, height / 4, width / 2, height / 2);
+                    g.FillRectangle(Brushes.Black, 5, 5, 1, 1);
+                }
+                using (RasterImage image = RasterImageConverter.ConvertFromImage(b, ConvertFromImageOptions.None))
+                    new RasterCodecs().Save(image, file, RasterImageFormat.CcittGroup4, 1);
+            }
+            return file;
+        }
+
+        /// <summary>A workflow with a file selection step, as the configurator makes it.</summary>
+        private static Workflow NewWorkflow(string name, FileSelection files, params IWorkStep[] steps)
+        {
+            Workflow wf = new Workflow { Name = name };
+            foreach (IWorkStep step in new IWorkStep[] { files }.Concat(steps))
+            {
+                step.Position = wf.CountWorkSteps + 1;
+                wf.Add(step);
+            }
+            return wf;
+        }
+
+        /// <summary>Stores the workflow and loads it into the main window through the manager.</summary>
+        private void Load(Workflow wf)
+        {
+            new WorkflowXmlStore().Save(wf);
+            answers.Enqueue(f =>
+            {
+                ListBox list = Get<ListBox>(f, "listboxWorkflows");
+                list.SelectedItem = list.Items.Cast<Workflow>().Single(w => w.Name == wf.Name);
+                Press(f, "buttonLoad");
+            });
+            Click("buttonItemWorkflowManager");
+            Until(() => form.Workflow != null);
+        }
+
+        /// <summary>The step the running workflow waits on (after it, the next one runs).</summary>
+        private IWorkStep Waiting { get { return form.Workflow.PrevWorkStep; } }
+
+        /// <summary>Does what the user does while the workflow waits, until it has stopped:
+        /// picks the points, places the frame, fills in the data entry.</summary>
+        private void RunToEnd(params string[] data)
+        {
+            int entry = 0;
+            Until(() =>
+            {
+                FrmDataEntry dataEntry = Get<FrmDataEntry>(form, "frmDataEntry");
+                if (dataEntry != null && dataEntry.Visible)
+                {
+                    Get<Dictionary<TextBoxX, DataField>>(dataEntry, "textBoxToDataField").First(p => p.Value.Required).Key.Text = data[entry++];
+                    Press(dataEntry, "buttonOK");
+                }
+                int w = form.ImageInfo.Width, h = form.ImageInfo.Height;
+                switch (Image.InteractiveMode)
+                {
+                    case InteractiveMode.CropFree: Drag(new Point(w / 10, h / 10), new Point(w * 9 / 10, h * 9 / 10)); break;
+                    case InteractiveMode.Rotate: Drag(new Point(w / 10, h / 10), new Point(w * 9 / 10, h / 10 + 5)); break;
+                    case InteractiveMode.ClipFrame: Drag(new Point(w / 2, h / 2), new Point(w / 2 + 1, h / 2 + 1)); break;
+                }
+                return form.Workflow.WorkflowStatus == WorkflowStatus.Stopped;
+            });
+        }
+
+        #endregion
+
+        [Fact]
+        public void AWorkflowWithEveryStepRunsThroughTwoImagesAndLeavesItsResultsOnDisk()
+        {
+            string source = Path.Combine(dir, "in"), target = Path.Combine(dir, "out"), target2 = Path.Combine(dir, "out2"), moved = Path.Combine(dir, "done"), data = Path.Combine(dir, "data");
+            foreach (string d in new[] { target, target2, moved, data }) Directory.CreateDirectory(d);
+            MakeImage(source, "a.tif");
+            MakeImage(source, "b.tif", 200, 300);
+            FileSelection files = new FileSelection { SourceDirectory = source, TargetDirectory = target, Format = (int)RasterImageFormat.TifLzw, MultipleTargetDirectories = true, TargetDirectory2 = target2, Format2 = (int)RasterImageFormat.Jpeg, Quality2 = 80, MoveToDirectory = moved };
+            DataEntry entry = new DataEntry { DataDirectory = data, SeparateDataFiles = true, Prefix = "P" };
+            entry.DataFields.Add(new DataField(entry.Id) { Name = "Nummer", FieldNo = 1, MaxLength = 20, Required = true, UseToGenerateFileName = true });
+            entry.DataFields.Add(new DataField(entry.Id) { Name = "Datei", FieldNo = 2, MaxLength = 20, SystemVariable = 4, UseToGenerateFileName = true });
+            Workflow wf = NewWorkflow("Alles", files, new Rasterize { ChangeResolution = true, Resolution = 200 }, new Rotate { RotateTypeAuto = RotateType.Rotate90 },
+                new Deskew { UsePickPoints = true }, new Despeckle(), new Flip(), new PreCrop(), new Crop { UseAutoFrame = true }, entry, new Confirm());
+            Load(wf);
+
+            AnswerFileDialog(Path.Combine(source, "a.tif"), Path.Combine(source, "b.tif"));
+            for (int i = 0; i < 2; i++) answers.Enqueue(f => Press(f, "buttonContinue"));
+            Click("buttonItemWorkflowStart");
+            RunToEnd("11", "22");
+
+            Assert.Equal(new[] { "Workflow wurde beendet" }, messages);
+            Assert.Equal(new[] { "P-11-a.tif", "P-22-b.tif" }, Directory.GetFiles(target).Select(Path.GetFileName).OrderBy(n => n));
+            Assert.Equal(new[] { "P-11-a.jpg", "P-22-b.jpg" }, Directory.GetFiles(target2).Select(Path.GetFileName).OrderBy(n => n));
+            Assert.Equal(new[] { "a.tif", "b.tif" }, Directory.GetFiles(moved).Select(Path.GetFileName).OrderBy(n => n));
+            Assert.Empty(Directory.GetFiles(source));
+            Assert.Equal(new[] { "Nummer;Datei", "11;a.tif", "22;b.tif" }, File.ReadAllLines(Path.Combine(data, "index.csv")));
+            Assert.Equal(File.ReadAllText(Path.Combine(data, "index.csv")), File.ReadAllText(Path.Combine(data, "~index.bak")));
+            Assert.Equal("22;b.tif", File.ReadAllText(Path.Combine(data, "P-22-b.txt")));
+            using (RasterImage saved = new RasterCodecs().Load(Path.Combine(target, "P-22-b.tif")))
+                Assert.Equal(96, saved.XResolution); // Testversion: gespeichert mit 96 dpi und Wasserzeichen
+        }
+    }
+}
