@@ -108,6 +108,7 @@ namespace EasyRaster.Tests
         /// <summary>Clicks a ribbon item of the main window.</summary>
         private void Click(string item)
         {
+            Log("click " + item);
             typeof(BaseItem).GetMethod("RaiseClick", Any).Invoke(Get<BaseItem>(form, item), null);
             Application.DoEvents();
         }
@@ -125,13 +126,14 @@ namespace EasyRaster.Tests
             while (!done())
             {
                 Assert.True(watch.ElapsedMilliseconds < 20000, "timeout");
-                if (watch.ElapsedMilliseconds % 500 < 6) Log("until " + String.Join(",", Application.OpenForms.Cast<Form>().Select(f => f.GetType().Name + ":" + f.Text)) + " " + (FrmEasyRaster.Instance != null && FrmEasyRaster.Instance.Workflow != null ? FrmEasyRaster.Instance.Workflow.WorkflowStatus + " " + FrmEasyRaster.Instance.Workflow.NextWorkStep : ""));
+                if (watch.ElapsedMilliseconds % 500 < 6) Log("until " + String.Join(",", Application.OpenForms.Cast<Form>().Select(f => f.GetType().Name + ":" + f.Text)) + " " + (FrmEasyRaster.Instance != null && FrmEasyRaster.Instance.Workflow != null ? FrmEasyRaster.Instance.Workflow.WorkflowStatus + " " + FrmEasyRaster.Instance.Workflow.NextWorkStep + " " + Get<ImageControl>(FrmEasyRaster.Instance, "imageControl").InteractiveMode : ""));
                 Application.DoEvents();
                 System.Threading.Thread.Sleep(5);
             }
         }
 
-        /// <summary>Answers the next file dialog with the given names in its folder.</summary>
+        /// <summary>Answers the next file dialog with the given paths. (Its folder should hold no
+        /// images: Mono's dialog may hang on closing while it still makes their thumbnails.)</summary>
         private void AnswerFileDialog(params string[] paths)
         {
             answers.Enqueue(f =>
@@ -206,6 +208,9 @@ namespace EasyRaster.Tests
             });
             Click("buttonItemWorkflowManager");
             Until(() => form.Workflow != null);
+            WorkflowController c = Get<WorkflowController>(form, "workflowController");
+            c.WorkStepExecuting += (x, e) => Log("executing " + e.WorkStep);
+            c.WorkStepExecuted += (x, e) => Log("executed " + e.WorkStep + " " + e.WorkStepResult);
         }
 
         /// <summary>The step the running workflow waits on (after it, the next one runs).</summary>
@@ -244,7 +249,7 @@ namespace EasyRaster.Tests
             foreach (string d in new[] { target, target2, moved, data }) Directory.CreateDirectory(d);
             MakeImage(source, "a.tif");
             MakeImage(source, "b.tif", 200, 300);
-            FileSelection files = new FileSelection { SourceDirectory = source, TargetDirectory = target, Format = (int)RasterImageFormat.TifLzw, MultipleTargetDirectories = true, TargetDirectory2 = target2, Format2 = (int)RasterImageFormat.Jpeg, Quality2 = 80, MoveToDirectory = moved };
+            FileSelection files = new FileSelection { SourceDirectory = dir, TargetDirectory = target, Format = (int)RasterImageFormat.TifLzw, MultipleTargetDirectories = true, TargetDirectory2 = target2, Format2 = (int)RasterImageFormat.Jpeg, Quality2 = 80, MoveToDirectory = moved };
             DataEntry entry = new DataEntry { DataDirectory = data, SeparateDataFiles = true, Prefix = "P" };
             entry.DataFields.Add(new DataField(entry.Id) { Name = "Nummer", FieldNo = 1, MaxLength = 20, Required = true, UseToGenerateFileName = true });
             entry.DataFields.Add(new DataField(entry.Id) { Name = "Datei", FieldNo = 2, MaxLength = 20, SystemVariable = 4, UseToGenerateFileName = true });
@@ -267,6 +272,79 @@ namespace EasyRaster.Tests
             Assert.Equal("22;b.tif", File.ReadAllText(Path.Combine(data, "P-22-b.txt")));
             using (RasterImage saved = new RasterCodecs().Load(Path.Combine(target, "P-22-b.tif")))
                 Assert.Equal(96, saved.XResolution); // Testversion: gespeichert mit 96 dpi und Wasserzeichen
+        }
+
+        private string[] toOpen;
+
+        /// <summary>Starts the loaded workflow, choosing the images of Files in the file dialog.</summary>
+        private void Start()
+        {
+            AnswerFileDialog(toOpen);
+            Click("buttonItemWorkflowStart");
+        }
+
+        private bool Enabled(string item) { return Get<BaseItem>(form, item).Enabled; }
+
+        /// <summary>A Directory-mode file selection of the given images (saved to "out") and the steps.</summary>
+        private FileSelection Files(params string[] names)
+        {
+            string source = Path.Combine(dir, "in");
+            foreach (string n in names) MakeImage(source, n);
+            toOpen = names.Select(n => Path.Combine(source, n)).ToArray();
+            return new FileSelection { SourceDirectory = dir, TargetDirectory = Directory.CreateDirectory(Path.Combine(dir, "out")).FullName };
+        }
+
+        [Fact]
+        public void TheRunButtonsStartPauseContinueNextRepeatSkipStopAndUnload()
+        {
+            Load(NewWorkflow("Lauf", Files("a.tif", "b.tif", "c.tif"), new PreCrop(), new Flip()));
+            FileSelection files = (FileSelection)form.Workflow[0];
+            Assert.Equal("Lauf", Get<RibbonBar>(form, "ribbonBarWorkflow").Text);
+            List<ItemContainer> steps = Get<ItemContainer>(form, "itemContainerWorkSteps").SubItems.Cast<ItemContainer>().ToList();
+            Assert.Equal(new[] { "Dateien auswählen", "Zeichnungen vorschneiden", "Spiegeln" }, steps.Select(c => ((ButtonItem)c.SubItems[0]).Tooltip));
+            Assert.All(steps, c => Assert.NotNull(((ButtonItem)c.SubItems[0]).Image));
+            Assert.True(Enabled("buttonItemWorkflowStart") && Enabled("buttonItemWorkflowClose") && !Enabled("buttonItemWorkflowPause") && !Enabled("buttonItemWorkflowStop"));
+
+            Start();
+            Until(() => Image.InteractiveMode == InteractiveMode.CropFree);
+            Assert.True(!Enabled("buttonItemWorkflowStart") && !Enabled("buttonItemWorkflowClose") && Enabled("buttonItemWorkflowNext") && Enabled("buttonItemWorkflowRepeat") && Enabled("buttonItemWorkflowSkip"));
+            Click("buttonItemWorkflowPause");
+            Assert.Equal(WorkflowStatus.Paused, form.Workflow.WorkflowStatus);
+            Assert.Equal("Weiter", Get<ButtonItem>(form, "buttonItemWorkflowPause").Text);
+            Assert.Equal(InteractiveMode.Zoom, Image.InteractiveMode);
+            Click("buttonItemWorkflowPause");
+            Until(() => Image.InteractiveMode == InteractiveMode.CropFree); // the waiting step runs again
+
+            Click("buttonItemWorkflowNext"); // without cropping: flip, save a, load b
+            Until(() => files.ImageFileName == "b.tif" && Image.InteractiveMode == InteractiveMode.CropFree);
+            Assert.True(File.Exists(Path.Combine(dir, "out", "a.tif")));
+            Click("buttonItemWorkflowRepeat");
+            Until(() => Image.InteractiveMode == InteractiveMode.CropFree);
+            Assert.Equal("b.tif", files.ImageFileName);
+            Click("buttonItemWorkflowSkip"); // b is not saved
+            Until(() => files.ImageFileName == "c.tif" && Image.InteractiveMode == InteractiveMode.CropFree);
+            Assert.False(File.Exists(Path.Combine(dir, "out", "b.tif")));
+
+            Click("buttonItemWorkflowStop");
+            Until(() => messages.Count == 1);
+            Assert.Equal("Workflow wurde beendet", messages[0]);
+            Assert.False(form.HasImage);
+            Assert.True(Enabled("buttonItemWorkflowStart"));
+            Click("buttonItemWorkflowClose");
+            Assert.Null(form.Workflow);
+            Assert.Equal("Workflow", Get<RibbonBar>(form, "ribbonBarWorkflow").Text);
+        }
+
+        [Fact]
+        public void AFailingStepStopsTheWorkflowAndShowsLastErrorAndThePlaceholdersFail()
+        {
+            Load(NewWorkflow("Druck", Files("a.tif"), new Print()));
+            Start();
+            Until(() => messages.Count == 2);
+            Assert.StartsWith("Fehler beim Ausführen des Arbeitsschrittes [Daten drucken]", messages[0]);
+            Assert.Equal("Workflow wurde beendet", messages[1]);
+            Assert.Equal(WorkflowStatus.Stopped, form.Workflow.WorkflowStatus);
+            Assert.Equal(WorkStepResult.Failed, new Recognize().Execute());
         }
     }
 }
