@@ -47,7 +47,15 @@ namespace EasyRaster.Tests
                 {
                     Log("modal " + f.GetType().Name + " " + MessageText(f));
                     if (answers.Count > 0)
-                        answers.Dequeue()(f);
+                    {
+                        // posted, so that dialogs the answer opens get answered too
+                        Action<Form> answer = answers.Dequeue();
+                        f.BeginInvoke(new Action(() =>
+                        {
+                            try { answer(f); }
+                            catch (Exception ex) { messages.Add("answer failed: " + ex); Log(ex.ToString()); f.Close(); }
+                        }));
+                    }
                     else
                     {
                         messages.Add(MessageText(f));
@@ -65,7 +73,7 @@ namespace EasyRaster.Tests
         {
             if (form != null && !form.IsDisposed)
             {
-                if (form.Workflow != null && form.Workflow.WorkflowStatus != WorkflowStatus.Stopped)
+                if (form.Workflow != null && (form.Workflow.WorkflowStatus == WorkflowStatus.Started || form.Workflow.WorkflowStatus == WorkflowStatus.Paused))
                     Call(Get<WorkflowController>(form, "workflowController"), "WorkflowStop");
                 form.Close();
                 form.Dispose();
@@ -139,6 +147,8 @@ namespace EasyRaster.Tests
             answers.Enqueue(f =>
             {
                 List<Control> all = All(f).ToList();
+                Stopwatch watch = Stopwatch.StartNew();
+                while (watch.ElapsedMilliseconds < 300) Application.DoEvents();
                 all.OfType<ComboBox>().First(c => c.DropDownStyle == ComboBoxStyle.DropDown).Text =
                     paths.Length == 1 ? paths[0] : String.Join(" ", paths.Select(p => "\"" + p + "\""));
                 all.OfType<Button>().First(b => b.Text.Contains("Open") || b.Text.Contains("Save") || b.Text.Contains("ffnen") || b.Text.Contains("Speichern")).PerformClick();
@@ -345,6 +355,77 @@ namespace EasyRaster.Tests
             Assert.Equal("Workflow wurde beendet", messages[1]);
             Assert.Equal(WorkflowStatus.Stopped, form.Workflow.WorkflowStatus);
             Assert.Equal(WorkStepResult.Failed, new Recognize().Execute());
+        }
+
+        private static ListBox List(Form f, string name) { return Get<ListBox>(f, name); }
+
+        private static void Select(ListBox list, string text)
+        {
+            list.SetSelected(list.Items.Cast<object>().Select(list.GetItemText).ToList().IndexOf(text), true);
+        }
+
+        private static string[] Texts(ListBox list) { return list.Items.Cast<object>().Select(list.GetItemText).ToArray(); }
+
+        [Fact]
+        public void TheManagerMakesEditsDeletesExportsImportsAndLoadsWorkflowsKeptOverARestart()
+        {
+            FrmWorkflowManager manager = new FrmWorkflowManager(new WorkflowXmlStore());
+            manager.Show();
+            answers.Enqueue(c =>
+            {
+                ListBox available = List(c, "lbxWorkStepsAvailable"), selected = List(c, "lbxWorkStepsSelected");
+                Assert.Equal(new[] { "Dateien auswählen" }, Texts(selected));
+                Assert.DoesNotContain("Dateien auswählen", Texts(available));
+                foreach (string step in new[] { "Rasterisieren", "Spiegeln", "Bereinigen" }) Select(available, step);
+                Press(c, "buttonAdd");
+                string[] t = Texts(selected);
+                Assert.Equal(new[] { "Bereinigen", "Rasterisieren", "Spiegeln" }, t.Skip(1).OrderBy(n => n));
+                selected.SelectedIndex = 3; Press(c, "buttonUp");
+                Assert.Equal(new[] { t[0], t[1], t[3], t[2] }, Texts(selected));
+                selected.SelectedIndex = 1; Press(c, "buttonUp"); Press(c, "buttonDown"); // never above the file selection
+                selected.SelectedIndex = 0; Press(c, "buttonRemove"); Press(c, "buttonDown"); // which stays first
+                Assert.Equal(new[] { t[0], t[3], t[1], t[2] }, Texts(selected));
+                selected.SelectedIndex = 3; Press(c, "buttonRemove");
+                Assert.Contains(t[2], Texts(available));
+                Press(c, "buttonOK"); // no name: stays open
+                Assert.True(c.Visible);
+                Get<TextBox>(c, "textBoxWorkflowName").Text = "Neu";
+                Press(c, "buttonOK");
+            });
+            Press(manager, "buttonNew");
+            Assert.Equal(new[] { "Geben Sie einen Namen für den Workflow ein", "Workflow wurde gespeichert" }, messages);
+            Assert.Equal(new[] { "Neu" }, Texts(List(manager, "listboxWorkflows")));
+
+            string file = Path.Combine(dir, "neu.xml");
+            List(manager, "listboxWorkflows").SelectedIndex = 0;
+            AnswerFileDialog(file);
+            Press(manager, "buttonExport");
+            AnswerFileDialog(file);
+            Press(manager, "buttonImport");
+            Assert.Equal(new[] { "Neu", "Neu_x" }, Texts(List(manager, "listboxWorkflows")));
+            Workflow imported = (Workflow)List(manager, "listboxWorkflows").Items[1];
+            Workflow made = (Workflow)List(manager, "listboxWorkflows").Items[0];
+            Assert.Equal(3, imported.CountWorkSteps);
+            Assert.Equal(Enumerable.Range(0, 3).Select(i => made[i].TypeId + made[i].StepName), Enumerable.Range(0, 3).Select(i => imported[i].TypeId + imported[i].StepName));
+            Assert.All(Enumerable.Range(0, imported.CountWorkSteps), i => Assert.Equal(imported.Id, imported[i].WorkflowId));
+
+            List(manager, "listboxWorkflows").SelectedIndex = 1;
+            answers.Enqueue(c => { Get<TextBox>(c, "textBoxWorkflowName").Text = "Zwei"; Press(c, "buttonOK"); });
+            Press(manager, "buttonEdit");
+            List(manager, "listboxWorkflows").SelectedIndex = 0;
+            answers.Enqueue(q => All(q).OfType<Button>().First(b => b.Text.Contains("Yes") || b.Text.Contains("Ja")).PerformClick());
+            Press(manager, "buttonDelete");
+            Assert.Equal(new[] { "Zwei" }, Texts(List(manager, "listboxWorkflows")));
+            Assert.Equal(new[] { "Workflow wurde exportiert", "Workflow wurde importiert", "Workflow wurde gespeichert", "Workflow wurde gelöscht" }, messages.Skip(2));
+            manager.Close();
+
+            form.Close();
+            form.Dispose();
+            form = Program.CreateMainForm();
+            form.Show();
+            Load(new Workflow { Name = "Drei" });
+            Assert.Equal("Drei", form.Workflow.Name);
+            Assert.Equal(new[] { "Drei", "Zwei" }, new WorkflowXmlStore().LoadAll().Select(w => w.Name).OrderBy(n => n));
         }
     }
 }
