@@ -427,5 +427,82 @@ namespace EasyRaster.Tests
             Assert.Equal("Drei", form.Workflow.Name);
             Assert.Equal(new[] { "Drei", "Zwei" }, new WorkflowXmlStore().LoadAll().Select(w => w.Name).OrderBy(n => n));
         }
+
+        private static void Check(Form f, string box, bool value = true) { Get<CheckBox>(f, box).Checked = value; }
+
+        private static void Text(Form f, string box, string text) { Get<Control>(f, box).Text = text; }
+
+        [Fact]
+        public void EachStepDialogSetsItsStepAndTheSettingsAreSavedAndLoadedBack()
+        {
+            string done = Directory.CreateDirectory(Path.Combine(dir, "done")).FullName;
+            Workflow wf = NewWorkflow("Dialoge", new FileSelection(), new Rasterize(), new Rotate(), new Deskew(), new Despeckle(), new Flip(),
+                new PreCrop(), new Crop(), new DataEntry(), new Confirm());
+            FrmWorkflowConfigurator configurator = new FrmWorkflowConfigurator(wf);
+            configurator.Show();
+            Action<int, Action<Form>> configure = (index, answer) =>
+            {
+                List(configurator, "lbxWorkStepsSelected").SelectedIndex = index;
+                if (answer != null) answers.Enqueue(answer);
+                Press(configurator, "buttonConfig");
+            };
+            configure(0, f =>
+            {
+                Check(f, "radioButtonSpooler"); Text(f, "textBoxSource", dir); Text(f, "textBoxTarget", dir); Text(f, "textBoxMoveTo", done);
+                Text(f, "textBoxPrefix", "S"); Text(f, "textBoxCounterStart", "5"); Get<ComboBox>(f, "comboBoxFormat").SelectedIndex = 1;
+                Press(f, "buttonOK");
+            });
+            configure(1, f => { Check(f, "checkBoxChangeResolution"); Text(f, "comboBoxResolution", "150"); Check(f, "checkBoxInvert"); Press(f, "buttonOK"); });
+            configure(2, f =>
+            {
+                Check(f, "radioButtonUseRotateSettings"); List(f, "listBoxDIN").SelectedIndex = 4; Check(f, "radioButtonPortrait180");
+                Press(f, "buttonOK");
+            });
+            configure(3, f => { Check(f, "checkBoxAutoDeskew"); Check(f, "radioButtonAngle"); Text(f, "textBoxAngle", "2"); Press(f, "buttonOK"); });
+            configure(4, f => { Get<DevComponents.Editors.IntegerInput>(f, "integerInputMaxDotWidth").Value = 5; Press(f, "buttonOK"); });
+            configure(5, null);
+            configure(6, f => { Get<ComboBox>(f, "comboBoxPickPoint1").SelectedValue = PickPoint.LeftBottom; Press(f, "buttonOK"); });
+            configure(7, f => { Check(f, "checkBoxUseFrame"); Get<ComboBox>(f, "comboBoxFrame").SelectedIndex = 3; Press(f, "buttonOK"); });
+            answers.Enqueue(f =>
+            {
+                Press(f, "btnNeu");
+                Get<DevComponents.Editors.IntegerInput>(f, "integerInputMaxLength").Value = 10;
+                Call(f, "integerInputMaxLength_Validated", f, EventArgs.Empty);
+                Get<ComboBox>(f, "cboMussfeld").SelectedIndex = 0;
+                Press(f, "btnAutoWerte");
+                Press(f, "btnDats");
+                Press(f, "btnOK");
+            });
+            answers.Enqueue(f => { ((FrmTextInput)f).TheText = "Nummer"; Press(f, "buttonOK"); });
+            answers.Enqueue(f => { Text(f, "textBoxValue", "A-7"); Press(f, "buttonAdd"); Press(f, "buttonOK"); });
+            answers.Enqueue(f => { Text(f, "textBoxDataDirectory", dir); Check(f, "checkBoxSeparateDataFiles"); Text(f, "textBoxPrefix", "X"); Press(f, "buttonOK"); });
+            configure(8, null);
+            configure(9, f => { Check(f, "radioButtonProceedAfterSeconds"); Get<DevComponents.Editors.IntegerInput>(f, "integerInputSeconds").Value = 7; Press(f, "btnOK"); });
+            Press(configurator, "buttonOK");
+            Assert.Equal(new[] { "Der Arbeitsschritt [Spiegeln] kann nicht konfiguriert werden" }, messages);
+
+            new WorkflowXmlStore().Save(wf);
+            Workflow w = new WorkflowXmlStore().LoadAll().Single();
+            FileSelection files = (FileSelection)w[0];
+            Assert.Equal(new object[] { ImageFileSelectMode.Spooler, dir, dir, done, "S", 5 }, new object[] { files.ImageFileSelectMode, files.SourceDirectory, files.TargetDirectory, files.MoveToDirectory, files.Prefix, files.CounterStart });
+            Assert.NotEqual(0, files.Format);
+            Rasterize rasterize = (Rasterize)w[1];
+            Assert.True(rasterize.ChangeResolution && rasterize.Invert && rasterize.Resolution == 150);
+            Rotate rotate = (Rotate)w[2];
+            Assert.True(rotate.UseRotateSettings);
+            Assert.Equal(RotateType.Rotate180, rotate.FindRotateSetting(form.PaperFormats[4].Id).RotateTypePortrait);
+            Deskew deskew = (Deskew)w[3];
+            Assert.True(deskew.AutoDeskew && !deskew.UsePickPoints && !deskew.EstimateAngle && deskew.Angle == 2);
+            Assert.Equal(5, ((Despeckle)w[4]).MaxDotWidth);
+            Assert.Equal(PickPoint.LeftBottom, ((PreCrop)w[6]).PickPoint1);
+            Crop crop = (Crop)w[7];
+            Assert.True(crop.UseFrame && !crop.UsePickPoints && crop.Frame == form.PaperFormats[3].Id);
+            DataEntry entry = (DataEntry)w[8];
+            DataField field = entry.DataFields.Single(d => d.Name == "Nummer");
+            Assert.Equal(new object[] { "Nummer", 10, true, "A-7" }, new object[] { field.Name, field.MaxLength, field.Required, field.GetAutoCompleteValuesAsStringArray().Single() });
+            Assert.True(entry.DataDirectory == dir && entry.SeparateDataFiles && entry.Prefix == "X");
+            Confirm confirm = (Confirm)w[9];
+            Assert.True(confirm.UseWaitingPeriod && confirm.WaitingPeriod == 7);
+        }
     }
 }
