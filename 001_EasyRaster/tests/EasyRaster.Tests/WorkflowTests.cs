@@ -244,7 +244,7 @@ namespace EasyRaster.Tests
                 {
                     case InteractiveMode.CropFree: Drag(new Point(w / 10, h / 10), new Point(w * 9 / 10, h * 9 / 10)); break;
                     case InteractiveMode.Rotate: Drag(new Point(w / 10, h / 10), new Point(w * 9 / 10, h / 10 + 5)); break;
-                    case InteractiveMode.ClipFrame: Drag(new Point(w / 2, h / 2), new Point(w / 2 + 1, h / 2 + 1)); break;
+                    case InteractiveMode.ClipFrame: Drag(new Point(w / 2, h / 2), new Point(w / 2, h / 2)); break; // a click places the frame
                 }
                 return form.Workflow.WorkflowStatus == WorkflowStatus.Stopped;
             });
@@ -503,6 +503,47 @@ namespace EasyRaster.Tests
             Assert.True(entry.DataDirectory == dir && entry.SeparateDataFiles && entry.Prefix == "X");
             Confirm confirm = (Confirm)w[9];
             Assert.True(confirm.UseWaitingPeriod && confirm.WaitingPeriod == 7);
+        }
+
+        [Fact]
+        public void TheSpoolerTakesFilesDroppedIntoItsFolderUntilItsWaitingIsCancelled()
+        {
+            string spool = Path.Combine(dir, "spool"), done = Directory.CreateDirectory(Path.Combine(dir, "done")).FullName, target = Directory.CreateDirectory(Path.Combine(dir, "out")).FullName;
+            MakeImage(spool, "a.tif");
+            File.WriteAllText(Path.Combine(done, "S7.tif"), "");
+            Load(NewWorkflow("Spooler", new FileSelection { ImageFileSelectMode = ImageFileSelectMode.Spooler, SourceDirectory = spool, MoveToDirectory = done, Prefix = "S", CounterStart = 5, TargetDirectory = target, OverwriteMovedFiles = true }, new Flip()));
+            answers.Enqueue(f => { Assert.IsType<FrmSpooler>(f); MakeImage(spool, "b.tif"); });
+            answers.Enqueue(f => Press(f, "buttonCancel"));
+            Click("buttonItemWorkflowStart");
+            Until(() => form.Workflow.WorkflowStatus == WorkflowStatus.Stopped);
+            Assert.Equal(new[] { "S7.tif", "S8.tif", "S9.tif" }, Directory.GetFiles(done).Select(Path.GetFileName).OrderBy(n => n));
+            Assert.Equal(new[] { "S8.tif", "S9.tif" }, Directory.GetFiles(target).Select(Path.GetFileName).OrderBy(n => n));
+            Assert.Empty(Directory.GetFiles(spool));
+            Assert.Equal(new[] { "Workflow wurde beendet" }, messages);
+        }
+
+        [Fact]
+        public void SingleModeRotatesPerPaperFormatDeskewsByAngleAndEstimateAndCropsByPointsAndFrame()
+        {
+            string target = Directory.CreateDirectory(Path.Combine(dir, "out")).FullName;
+            string a = MakeImage(Path.Combine(dir, "in"), "a.tif", 234, 165); // DIN A4 quer bei 20 dpi
+            using (RasterImage image = new RasterCodecs().Load(a)) { image.XResolution = image.YResolution = 20; new RasterCodecs().Save(image, a, RasterImageFormat.CcittGroup4, 1); }
+            Load(NewWorkflow("Einzeln", new FileSelection { ImageFileSelectMode = ImageFileSelectMode.Single, SourceDirectory = dir, TargetDirectory = target },
+                new Rotate { UseRotateSettings = true }, new Deskew { AutoDeskew = true, EstimateAngle = false, Angle = 90 }, new Deskew { AutoDeskew = true },
+                new Crop(), new Crop { UsePickPoints = false, UseFrame = true, Frame = 7 }));
+            AnswerFileDialog(a);
+            Click("buttonItemWorkflowStart");
+            RunToEnd();
+            // A4 landscape turned upright, back by the fixed 90°, the estimate finds nothing to
+            // straighten, the picked points cut 80 %; the frame (DIN A6, from the click to the
+            // image's edge) is clipped onto a second page.
+            using (RasterImage saved = new RasterCodecs().Load(Path.Combine(target, "a.tif")))
+            {
+                Assert.Equal(new[] { 187, 132, 2 }, new[] { saved.Width, saved.Height, saved.PageCount });
+                saved.Page = 2;
+                Assert.Equal(new[] { 94 * 96 / 20, 66 * 96 / 20 + 1 }, new[] { saved.Width, saved.Height }); // the trial's save sets 96 dpi
+            }
+            Assert.Equal(new[] { "Workflow wurde beendet" }, messages);
         }
     }
 }
