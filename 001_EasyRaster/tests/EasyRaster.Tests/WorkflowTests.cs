@@ -45,7 +45,6 @@ namespace EasyRaster.Tests
             {
                 foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal && f.Visible && seen.Add(f)).ToList())
                 {
-                    Log("modal " + f.GetType().Name + " " + MessageText(f));
                     if (answers.Count > 0)
                     {
                         // posted, so that dialogs the answer opens get answered too
@@ -53,7 +52,7 @@ namespace EasyRaster.Tests
                         f.BeginInvoke(new Action(() =>
                         {
                             try { answer(f); }
-                            catch (Exception ex) { messages.Add("answer failed: " + ex); Log(ex.ToString()); f.Close(); }
+                            catch (Exception ex) { messages.Add("answer failed: " + ex); f.Close(); }
                         }));
                     }
                     else
@@ -88,8 +87,6 @@ namespace EasyRaster.Tests
 
         #region Helpers
 
-        internal static void Log(string s) { File.AppendAllText("/tmp/wftest.log", DateTime.Now.ToString("HH:mm:ss.fff ") + s + "\n"); }
-
         private static string MessageText(Form f)
         {
             FieldInfo text = f.GetType().GetField("msgbox_text", Any);
@@ -116,7 +113,6 @@ namespace EasyRaster.Tests
         /// <summary>Clicks a ribbon item of the main window.</summary>
         private void Click(string item)
         {
-            Log("click " + item);
             typeof(BaseItem).GetMethod("RaiseClick", Any).Invoke(Get<BaseItem>(form, item), null);
             Application.DoEvents();
         }
@@ -134,7 +130,6 @@ namespace EasyRaster.Tests
             while (!done())
             {
                 Assert.True(watch.ElapsedMilliseconds < 20000, "timeout");
-                if (watch.ElapsedMilliseconds % 500 < 6) Log("until " + String.Join(",", Application.OpenForms.Cast<Form>().Select(f => f.GetType().Name + ":" + f.Text)) + " " + (FrmEasyRaster.Instance != null && FrmEasyRaster.Instance.Workflow != null ? FrmEasyRaster.Instance.Workflow.WorkflowStatus + " " + FrmEasyRaster.Instance.Workflow.NextWorkStep + " " + Get<ImageControl>(FrmEasyRaster.Instance, "imageControl").InteractiveMode : ""));
                 Application.DoEvents();
                 System.Threading.Thread.Sleep(5);
             }
@@ -218,9 +213,6 @@ namespace EasyRaster.Tests
             });
             Click("buttonItemWorkflowManager");
             Until(() => form.Workflow != null);
-            WorkflowController c = Get<WorkflowController>(form, "workflowController");
-            c.WorkStepExecuting += (x, e) => Log("executing " + e.WorkStep);
-            c.WorkStepExecuted += (x, e) => Log("executed " + e.WorkStep + " " + e.WorkStepResult);
         }
 
         /// <summary>The step the running workflow waits on (after it, the next one runs).</summary>
@@ -543,6 +535,48 @@ namespace EasyRaster.Tests
                 saved.Page = 2;
                 Assert.Equal(new[] { 94 * 96 / 20, 66 * 96 / 20 + 1 }, new[] { saved.Width, saved.Height }); // the trial's save sets 96 dpi
             }
+            Assert.Equal(new[] { "Workflow wurde beendet" }, messages);
+        }
+
+        private FrmDataEntry DataEntryForm { get { return Get<FrmDataEntry>(form, "frmDataEntry"); } }
+
+        /// <summary>Waits for the data entry window, types the value and presses OK.</summary>
+        private TextBoxX Enter(string value)
+        {
+            Until(() => DataEntryForm != null && DataEntryForm.Visible);
+            FrmDataEntry f = DataEntryForm;
+            TextBoxX box = Get<Dictionary<TextBoxX, DataField>>(f, "textBoxToDataField").Single(p => p.Value.Required).Key;
+            box.Text = value;
+            Press(f, "buttonOK");
+            return box;
+        }
+
+        [Fact]
+        public void DataEntryChecksItsFieldsAndOffersItsValuesAndConfirmContinuesSkipsOrStops()
+        {
+            string data = Directory.CreateDirectory(Path.Combine(dir, "data")).FullName;
+            DataEntry entry = new DataEntry { DataDirectory = data };
+            DataField field = new DataField(entry.Id) { Name = "Nummer", MaxLength = 3, Required = true, AutoComplete = true };
+            field.AutoCompleteValues.Add(new AutoCompleteValue(field.Id) { Value = "X1" });
+            entry.DataFields.Add(field);
+            Load(NewWorkflow("Erfassen", Files("a.tif", "b.tif", "c.tif"), entry, new Confirm { UseWaitingPeriod = true, WaitingPeriod = 1 }));
+            Start();
+            answers.Enqueue(f => { }); // the countdown continues by itself
+            answers.Enqueue(f => Press(f, "buttonSkip"));
+            answers.Enqueue(f => Press(f, "buttonStop"));
+
+            TextBoxX box = Enter("");
+            Assert.Equal(new[] { "X1" }, box.AutoCompleteCustomSource.Cast<string>());
+            Assert.True(DataEntryForm.Visible); // required
+            Enter("1234");
+            Assert.Same(box, Get<Dictionary<TextBoxX, DataField>>(DataEntryForm, "textBoxToDataField").Keys.Single()); // too long
+            Enter("X1");
+            Enter("X2"); // then skipped: not saved
+            Enter("X3"); // then stopped: paused
+            Until(() => form.Workflow.WorkflowStatus == WorkflowStatus.Paused);
+            Click("buttonItemWorkflowStop");
+            Assert.Equal(new[] { "X1.tif" }, Directory.GetFiles(Path.Combine(dir, "out")).Select(Path.GetFileName));
+            Assert.Equal(new[] { "Nummer", "X1", "X2", "X3" }, File.ReadAllLines(Path.Combine(data, "index.csv")));
             Assert.Equal(new[] { "Workflow wurde beendet" }, messages);
         }
     }
