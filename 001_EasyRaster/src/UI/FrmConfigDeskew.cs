@@ -78,7 +78,7 @@ namespace EasyRaster.UI
 
 
 			// Valid range entered?
-			if(Math.Abs(angle) < 0 || Math.Abs(angle) > 360)
+			if(angle < 0 || angle > 360)
 			{
 				MessageBoxes.ShowExclamation(this, "Der Drehwinkel darf nur Werte von 0° bis 360° annehmen", Text);
 				return false;

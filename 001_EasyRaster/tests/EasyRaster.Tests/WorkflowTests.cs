@@ -579,5 +579,19 @@ namespace EasyRaster.Tests
             Assert.Equal(new[] { "Nummer", "X1", "X2", "X3" }, File.ReadAllLines(Path.Combine(data, "index.csv")));
             Assert.Equal(new[] { "Workflow wurde beendet" }, messages);
         }
+
+        [Fact]
+        public void TheDeskewDialogTakesOnlyAnAngleFrom0To360()
+        {
+            Deskew deskew = new Deskew();
+            using (FrmConfigDeskew f = new FrmConfigDeskew(deskew))
+            {
+                f.Show();
+                Check(f, "checkBoxAutoDeskew"); Check(f, "radioButtonAngle"); Text(f, "textBoxAngle", "-5");
+                Press(f, "buttonOK");
+                Assert.Equal(new[] { "Der Drehwinkel darf nur Werte von 0° bis 360° annehmen" }, messages);
+                Assert.False(deskew.AutoDeskew);
+            }
+        }
     }
 }
