@@ -590,7 +590,7 @@ namespace EasyRaster.Tests
                 Check(f, "checkBoxAutoDeskew"); Check(f, "radioButtonAngle"); Text(f, "textBoxAngle", "-5");
                 Press(f, "buttonOK");
                 Assert.Equal(new[] { "Der Drehwinkel darf nur Werte von 0° bis 360° annehmen" }, messages);
-                Assert.False(deskew.AutoDeskew);
+                Assert.True(deskew.EstimateAngle && deskew.Angle == 0); // not taken over
             }
         }
     }
