@@ -1,0 +1,536 @@
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using DevComponents.DotNetBar;
+using EasyRaster.WF;
+using Leadtools;
+using Leadtools.Codecs;
+using Leadtools.Drawing;
+using Leadtools.WinForms;
+using MideNo;
+using Xunit;
+
+namespace EasyRaster.Tests
+{
+    /// <summary>
+    /// The jobs of the main window, each through the ribbon item, toolbar button or key the user
+    /// takes, on images the tests make. The data folder is moved aside for each test and put back
+    /// after; modal dialogs are answered (or closed) from a timer, their texts kept.
+    /// </summary>
+    public class MainWindowTests : IDisposable
+    {
+        private const BindingFlags Any = BindingFlags.Instance | BindingFlags.Static | BindingFlags.Public | BindingFlags.NonPublic;
+        private readonly string backup = DataStorage.DataDirectory + ".test-" + Guid.NewGuid().ToString("N");
+        private readonly string dir = Path.Combine(Path.GetTempPath(), "easyraster-test-" + Guid.NewGuid().ToString("N"));
+        private readonly List<string> messages = new List<string>();
+        private readonly Queue<Action<Form>> answers = new Queue<Action<Form>>();
+        private readonly HashSet<Form> seen = new HashSet<Form>();
+        private readonly Timer timer = new Timer { Interval = 50 };
+        private FrmEasyRaster form;
+
+        public MainWindowTests()
+        {
+            if (Directory.Exists(DataStorage.DataDirectory))
+                Directory.Move(DataStorage.DataDirectory, backup);
+            Directory.CreateDirectory(dir);
+            timer.Tick += (s, e) =>
+            {
+                foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal && f.Visible && seen.Add(f)).ToList())
+                {
+                    if (answers.Count > 0)
+                        answers.Dequeue()(f);
+                    else
+                    {
+                        messages.Add(MessageText(f));
+                        f.Close();
+                    }
+                }
+            };
+            timer.Start();
+            Start();
+        }
+
+        public void Dispose()
+        {
+            if (form != null && !form.IsDisposed)
+            {
+                form.Close();
+                form.Dispose();
+            }
+            timer.Dispose();
+            if (Directory.Exists(DataStorage.DataDirectory))
+                Directory.Delete(DataStorage.DataDirectory, true);
+            if (Directory.Exists(backup))
+                Directory.Move(backup, DataStorage.DataDirectory);
+            Directory.Delete(dir, true);
+        }
+
+        #region Helpers
+
+        /// <summary>Starts the program's main window as Program.Main does and lets it load.</summary>
+        private void Start()
+        {
+            form = Program.CreateMainForm();
+            form.Show();
+            Application.DoEvents();
+        }
+
+        /// <summary>Closes the main window (saving its data) and starts it again.</summary>
+        private void Restart()
+        {
+            form.Close();
+            form.Dispose();
+            Start();
+        }
+
+        private static string MessageText(Form f)
+        {
+            FieldInfo text = f.GetType().GetField("msgbox_text", Any);
+            return text != null ? (string)text.GetValue(f) : f.Text;
+        }
+
+        private T Get<T>(string field)
+        {
+            return (T)typeof(FrmEasyRaster).GetField(field, Any).GetValue(form);
+        }
+
+        private ImageControl Image { get { return Get<ImageControl>("imageControl"); } }
+
+        private ImageInfo Info { get { return form.ImageInfo; } }
+
+        /// <summary>Clicks a ribbon item (as its button on screen does), waiting for dialogs it opens.</summary>
+        private void Click(string item)
+        {
+            Click(Get<BaseItem>(item));
+        }
+
+        private static void Click(BaseItem item)
+        {
+            typeof(BaseItem).GetMethod("RaiseClick", Any).Invoke(item, null);
+            Application.DoEvents();
+        }
+
+        /// <summary>Presses a key as the user does: the shortcut keys, then the form's key events.</summary>
+        private void Press(Keys key)
+        {
+            bool shortcut = (bool)typeof(ShortcutsCollection).GetMethod("Process", Any).Invoke(null, new object[] { form, key });
+            if (!shortcut)
+            {
+                Raise(form, "OnKeyDown", new KeyEventArgs(key));
+                Raise(form, "OnKeyUp", new KeyEventArgs(key));
+            }
+            Application.DoEvents();
+        }
+
+        private static void Raise(Control control, string method, EventArgs e)
+        {
+            typeof(Control).GetMethod(method, Any, null, new[] { e.GetType() == typeof(KeyEventArgs) ? typeof(KeyEventArgs) : e is MouseEventArgs ? typeof(MouseEventArgs) : typeof(EventArgs) }, null).Invoke(control, new object[] { e });
+        }
+
+        /// <summary>Drags with the left mouse button in the viewer, between two image points.</summary>
+        private void Drag(Point from, Point to, MouseButtons button = MouseButtons.Left)
+        {
+            RasterImageViewer viewer = Image.Controls.OfType<RasterImageViewer>().Single();
+            Point a = viewer.ImageToViewerPoint(from, false), b = viewer.ImageToViewerPoint(to, false);
+            Raise(viewer, "OnMouseEnter", EventArgs.Empty);
+            Raise(viewer, "OnMouseDown", new MouseEventArgs(button, 1, a.X, a.Y, 0));
+            Raise(viewer, "OnMouseMove", new MouseEventArgs(button, 0, b.X, b.Y, 0));
+            Raise(viewer, "OnMouseUp", new MouseEventArgs(button, 1, b.X, b.Y, 0));
+            Application.DoEvents();
+        }
+
+        /// <summary>Answers the next file dialog: types the name, picks the filter, confirms.</summary>
+        private void AnswerFileDialog(string path, int filterIndex = 0)
+        {
+            answers.Enqueue(f =>
+            {
+                List<Control> all = All(f).ToList();
+                ComboBox name = all.OfType<ComboBox>().First(c => c.DropDownStyle == ComboBoxStyle.DropDown);
+                if (filterIndex > 0)
+                    all.OfType<ComboBox>().Last(c => c.DropDownStyle == ComboBoxStyle.DropDownList).SelectedIndex = filterIndex - 1;
+                name.Text = path;
+                all.OfType<Button>().First(b => b.Text.Contains("Open") || b.Text.Contains("Save") || b.Text.Contains("ffnen") || b.Text.Contains("Speichern")).PerformClick();
+            });
+        }
+
+        private static T Field<T>(object o, string name)
+        {
+            return (T)o.GetType().GetField(name, Any).GetValue(o);
+        }
+
+        /// <summary>Clicks a button of a dialog.</summary>
+        private static void ClickIn(Form f, string button)
+        {
+            Field<Button>(f, button).PerformClick();
+        }
+
+        private string Status(int n)
+        {
+            return Get<LabelItem>("statusLabelItem" + n).Text;
+        }
+
+        /// <summary>The shown page, saved as plain TIFF by the image control and read back.</summary>
+        private Bitmap Shown()
+        {
+            string file = Path.Combine(dir, Guid.NewGuid().ToString("N") + ".tif");
+            Image.SaveImage(file, RasterImageFormat.Tif);
+            using (Bitmap b = new Bitmap(file)) return new Bitmap(b);
+        }
+
+        private static bool Dark(Bitmap b, int x, int y)
+        {
+            return b.GetPixel(x, y).GetBrightness() < 0.5;
+        }
+
+        private int Pages { get { return All(Image).OfType<ListView>().Single().Items.Count; } }
+
+        private static IEnumerable<Control> All(Control control)
+        {
+            return control.Controls.Cast<Control>().SelectMany(c => new[] { c }.Concat(All(c)));
+        }
+
+        /// <summary>A white page with a black block, at the given resolution.</summary>
+        private static Bitmap Page(int width, int height, int dpi, Rectangle? block = null)
+        {
+            Bitmap b = new Bitmap(width, height);
+            b.SetResolution(dpi, dpi);
+            using (Graphics g = Graphics.FromImage(b))
+            {
+                g.Clear(Color.White);
+                if (block.HasValue) g.FillRectangle(Brushes.Black, block.Value);
+            }
+            return b;
+        }
+
+        /// <summary>Writes the pages as one file of the given format and bits per pixel.</summary>
+        private string MakeFile(string name, RasterImageFormat format, int bpp, params Bitmap[] pages)
+        {
+            string file = Path.Combine(dir, name);
+            RasterImage image = null;
+            foreach (Bitmap p in pages)
+            {
+                RasterImage raster = RasterImageConverter.ConvertFromImage(p, ConvertFromImageOptions.None);
+                if (image == null) image = raster;
+                else { image.AddPage(raster); raster.Dispose(); }
+            }
+            new RasterCodecs().Save(image, file, format, bpp);
+            image.Dispose();
+            return file;
+        }
+
+        private string Open(params Bitmap[] pages)
+        {
+            string file = MakeFile(Guid.NewGuid().ToString("N") + ".tif", RasterImageFormat.Tif, 0, pages);
+            Assert.True(form.FileLoadImage(file));
+            return file;
+        }
+
+        #endregion
+
+        #region File
+
+        [Fact]
+        public void Open_CtrlO_ShowsAMultiPageTiffAndAJpegWithResolutionAndDinSizeInTheComboBoxes()
+        {
+            string tif = MakeFile("two.tif", RasterImageFormat.TifLzw, 0, Page(1240, 1754, 150), Page(1240, 1754, 150));
+            AnswerFileDialog(tif);
+            Press(Keys.Control | Keys.O);
+
+            Assert.Equal("Alle Dateien (*.*) | *.*|" + ImageFiles.GetFileFilter(new[] { ImageFileType.Jpg, ImageFileType.Tif, ImageFileType.Pdf, ImageFileType.Plt }), Get<OpenFileDialog>("openFileDialog").Filter);
+            Assert.True(form.HasImage);
+            Assert.Equal(tif, Info.Path);
+            Assert.Equal(2, Pages);
+            Assert.Equal(150, Get<ComboBoxItem>("comboBoxItemScaleImageDPI").SelectedItem);
+            Assert.Equal(EnumHelper.DinFormatToString(DinFormat.DinA4), Get<ComboBoxItem>("comboBoxItemScaleImageDIN").SelectedItem);
+            Assert.True(Get<ComboBoxItem>("comboBoxItemScaleImageFactor").Enabled);
+            Assert.Equal("Zoom", Status(1));
+
+            string jpg = MakeFile("a5.jpg", RasterImageFormat.Jpeg, 24, Page(874, 1240, 150));
+            AnswerFileDialog(jpg);
+            Click("buttonItemFileOpen");
+            Assert.Equal(jpg, Info.Path);
+            Assert.Equal(1, Pages);
+            Assert.Equal(EnumHelper.DinFormatToString(DinFormat.DinA5), Get<ComboBoxItem>("comboBoxItemScaleImageDIN").SelectedItem);
+            Assert.Empty(messages);
+        }
+
+        [Fact]
+        public void Open_TheLoadOptionsChangeWhatTheNextOpenDoes()
+        {
+            string three = MakeFile("three.tif", RasterImageFormat.Tif, 0, Page(100, 100, 300), Page(100, 100, 300), Page(100, 100, 300));
+            string pdf = MakeFile("doc.pdf", RasterImageFormat.RasPdf, 0, Page(300, 300, 300));
+            answers.Enqueue(f =>
+            {
+                UI.FrmImageFileLoadOptions o = (UI.FrmImageFileLoadOptions)f;
+                Assert.False(o.UseMaxPages);
+                o.UseMaxPages = true;
+                o.MaxPages = 2;
+                o.RasterizeResolutionDocument = 150;
+                f.DialogResult = DialogResult.OK;
+            });
+            Click("buttonItemFileLoadOptions");
+
+            Assert.True(form.FileLoadImage(three));
+            Assert.Equal(2, Pages);
+            Assert.True(form.FileLoadImage(pdf));
+            Assert.Equal(150, Info.ResolutionX);
+        }
+
+        [Fact]
+        public void Open_AnUnsupportedFileAsksAndEndsInTheCodesMessage()
+        {
+            string note = Path.Combine(dir, "note.xyz");
+            File.WriteAllText(note, "kein Bild");
+            AnswerFileDialog(note);
+            answers.Enqueue(f => f.DialogResult = DialogResult.Yes);
+            Press(Keys.Control | Keys.O);
+
+            Assert.False(form.HasImage);
+            Assert.StartsWith("Fehler beim Laden eines Bildes:\n", Assert.Single(messages));
+
+            AnswerFileDialog(note);
+            answers.Enqueue(f => f.DialogResult = DialogResult.No);
+            Press(Keys.Control | Keys.O);
+            Assert.Single(messages);
+        }
+
+        [Fact]
+        public void Save_EachOfThe13FormatsWritesThatFormatWithWatermarkAnd96DpiInTrialMode()
+        {
+            Open(Page(600, 400, 300, new Rectangle(0, 0, 50, 50)));
+            RasterImageFormat[] formats = { RasterImageFormat.Tif, RasterImageFormat.CcittGroup4, RasterImageFormat.TifJpeg, RasterImageFormat.TifLzw, RasterImageFormat.Jpeg, RasterImageFormat.Jpeg411, RasterImageFormat.Jpeg422, RasterImageFormat.ExifJpeg411, RasterImageFormat.ExifJpeg, RasterImageFormat.RasPdf, RasterImageFormat.RasPdfG4, RasterImageFormat.RasPdfJpeg, RasterImageFormat.RasPdfLzw };
+            for (int i = 0; i < formats.Length; i++)
+            {
+                string file = Path.Combine(dir, "saved" + i + FrmEasyRaster.GetFileExtension(formats[i]));
+                AnswerFileDialog(file, i + 1);
+                Press(Keys.Control | Keys.S);
+                Assert.True(File.Exists(file), formats[i].ToString());
+                Assert.Equal(ImageFiles.GetImageFileType(formats[i]), ImageFiles.GetImageFileType(new RasterCodecs().GetInformation(file, true).Format));
+            }
+            Assert.Empty(messages);
+            Assert.True(License.IsDemo);
+            Assert.Equal(96, Info.ResolutionX);
+            using (Bitmap saved = new Bitmap(Path.Combine(dir, "saved0.tif")))
+            {
+                Assert.Equal(96, (int)saved.HorizontalResolution);
+                Assert.True(saved.GetPixel(saved.Width / 2, saved.Height / 2).GetBrightness() < 1f);
+            }
+        }
+
+        [Fact]
+        public void Save_TheSaveOptionsSetTheQuality()
+        {
+            Open(Page(400, 400, 96, new Rectangle(100, 100, 100, 100)));
+            long[] sizes = new long[2];
+            foreach (int quality in new[] { 100, 5 })
+            {
+                answers.Enqueue(f =>
+                {
+                    ((UI.FrmImageFileSaveOptions)f).Quality = quality;
+                    f.DialogResult = DialogResult.OK;
+                });
+                Click("buttonItemFileSaveOptions");
+                string file = Path.Combine(dir, "q" + quality + ".jpg");
+                AnswerFileDialog(file, 5);
+                Click("buttonItemFileSave");
+                sizes[quality == 100 ? 0 : 1] = new FileInfo(file).Length;
+            }
+            Assert.True(sizes[1] < sizes[0] / 2);
+            Assert.Equal(5, Image.ImageSaveOptions.Quality);
+        }
+
+        [Fact]
+        public void Print_ShowsTheCodesNotYetAvailableMessage()
+        {
+            Press(Keys.Control | Keys.P);
+            Assert.Equal("Die Funktion [Drucken] steht derzeit noch nicht zur Verfügung", Assert.Single(messages));
+        }
+
+        [Fact]
+        public void Close_RemovesTheImageAndResetsTheComboBoxes()
+        {
+            Open(Page(300, 200, 300));
+            Click("buttonItemFileClose");
+
+            Assert.False(form.HasImage);
+            Assert.False(Info.IsLoaded);
+            foreach (string combo in new[] { "comboBoxItemScaleImageDPI", "comboBoxItemScaleImageDIN", "comboBoxItemScaleImageFactor" })
+            {
+                Assert.False(Get<ComboBoxItem>(combo).Enabled);
+                Assert.Null(Get<ComboBoxItem>(combo).SelectedItem);
+            }
+            Assert.Equal("Bereit", Status(1));
+            Assert.False(form.FileSaveImage());
+        }
+
+        #endregion
+
+        #region Edit
+
+        [Fact]
+        public void Deskew_ByTwoPickedPointsAndAutomatically()
+        {
+            Bitmap skewed = Page(600, 450, 300);
+            using (Graphics g = Graphics.FromImage(skewed))
+            using (Pen pen = new Pen(Color.Black, 3))
+                for (int i = 0; i < 5; i++) g.DrawLine(pen, 50, 80 + i * 60, 550, 80 + i * 60 + 26);
+            Open(skewed);
+            Click("buttonItemDeskew");
+            Assert.Equal(InteractiveMode.Rotate, Image.InteractiveMode);
+            Assert.Equal("Ausrichten", Status(1));
+            Drag(new Point(50, 80), new Point(550, 106));
+
+            Bitmap b = Shown();
+            Func<int, int> firstDark = x => Enumerable.Range(0, b.Height).First(y => Dark(b, x, y));
+            Assert.InRange(firstDark(450) - firstDark(150), -3, 3);
+            Assert.Equal(InteractiveMode.Zoom, Image.InteractiveMode);
+
+            Open(skewed);
+            Click("buttonItemDeskewAuto");
+            b = Shown();
+            Assert.InRange(firstDark(450) - firstDark(150), -3, 3);
+        }
+
+        [Fact]
+        public void Crop_ByHandAutomaticallyAndWithADinFrameFromTheMenu()
+        {
+            Open(Page(300, 200, 300, new Rectangle(50, 40, 100, 60)));
+            Click("buttonItemCrop");
+            Assert.Equal("Beschneiden", Status(1));
+            Drag(new Point(20, 20), new Point(220, 170));
+            Assert.Equal(new Size(200, 150), new Size(Info.Width, Info.Height));
+            Assert.Equal(InteractiveMode.Zoom, Image.InteractiveMode);
+
+            Click("buttonItemCropAuto");
+            Assert.Equal(new Size(100, 60), new Size(Info.Width, Info.Height));
+
+            Open(Page(2480, 3508, 300));
+            ButtonItem a5 = Get<ButtonItem>("buttonItemCropDIN").SubItems.Cast<ButtonItem>().Single(i => i.Text == EnumHelper.DinFormatToString(DinFormat.DinA5));
+            Click(a5);
+            Assert.True(a5.Checked);
+            Assert.Equal(InteractiveMode.ClipFrame, Image.InteractiveMode);
+            Assert.Equal("Beschneiden nach DIN", Status(1));
+            Assert.True(Image.DirectCropFrameRightBottom);
+            Press(Keys.Space);
+            Assert.False(Image.DirectCropFrameRightBottom);
+            Drag(new Point(100, 100), new Point(101, 101));
+            Assert.Equal(DinFormat.DinA5, Image.EstimateDinFormat());
+
+            Click("buttonItemCropDIN");
+            Assert.Equal(InteractiveMode.ClipFrame, Image.InteractiveMode);
+        }
+
+        [Fact]
+        public void RotateAndFlip()
+        {
+            Open(Page(300, 200, 300, new Rectangle(0, 0, 50, 30)));
+            Click("buttonItemRotate90");
+            Bitmap b = Shown();
+            Assert.Equal(new Size(200, 300), b.Size);
+            Assert.True(Dark(b, 190, 10));
+            Click("buttonItemRotate180");
+            Assert.True(Dark(Shown(), 10, 290));
+            Click("buttonItemRotate270");
+            b = Shown();
+            Assert.Equal(new Size(300, 200), b.Size);
+            Assert.True(Dark(b, 290, 190));
+            Click("buttonItemFlipHorizontal");
+            Assert.True(Dark(Shown(), 10, 190));
+            Click("buttonItemFlipVertical");
+            Assert.True(Dark(Shown(), 10, 10));
+        }
+
+        [Fact]
+        public void Rasterize_FromTheComboBoxesTypedValuesAndOutOfRangeInput()
+        {
+            Open(Page(600, 400, 300));
+            ComboBoxItem dpi = Get<ComboBoxItem>("comboBoxItemScaleImageDPI"), din = Get<ComboBoxItem>("comboBoxItemScaleImageDIN"), factor = Get<ComboBoxItem>("comboBoxItemScaleImageFactor");
+            dpi.SelectedItem = 150;
+            Assert.Equal(150, Info.ResolutionX);
+            Assert.Equal(300, Info.Width);
+            factor.SelectedItem = 2.0f;
+            Assert.Equal(600, Info.Width);
+            din.SelectedItem = EnumHelper.DinFormatToString(DinFormat.DinA5);
+            Assert.Equal(PaperFormat.PixelFromMillimeters(210, 150), Info.Width);
+
+            dpi.Text = "200";
+            Raise(dpi.ComboBoxEx, "OnKeyUp", new KeyEventArgs(Keys.Return));
+            Assert.Equal(200, Info.ResolutionX);
+            dpi.Text = "250";
+            Raise(dpi.ComboBoxEx, "OnLostFocus", EventArgs.Empty);
+            Assert.Equal(250, Info.ResolutionX);
+
+            int width = Info.Width;
+            factor.Text = "0,5";
+            Raise(factor.ComboBoxEx, "OnKeyUp", new KeyEventArgs(Keys.Return));
+            Assert.InRange(Info.Width, width / 2 - 1, width / 2 + 1);
+
+            dpi.Text = "5000";
+            Raise(dpi.ComboBoxEx, "OnKeyUp", new KeyEventArgs(Keys.Return));
+            Assert.Contains("Die Auflösung (DPI) darf nur Werte zwischen", Get<ErrorProvider>("errorProviderScaleDPI").GetError(dpi.ComboBoxEx));
+            Assert.Equal(250, Info.ResolutionX);
+            factor.Text = "x";
+            Raise(factor.ComboBoxEx, "OnLostFocus", EventArgs.Empty);
+            Assert.Equal("Der Wert für den Skalierungsfaktor ist keine gültige Zahl!", Get<ErrorProvider>("errorProviderScaleFactor").GetError(factor.ComboBoxEx));
+            Assert.Empty(messages);
+        }
+
+        [Fact]
+        public void Despeckle_2x2_3x3_4x4_OnA1BitImage()
+        {
+            Bitmap page = Page(200, 200, 300);
+            using (Graphics g = Graphics.FromImage(page))
+            {
+                g.FillRectangle(Brushes.Black, 10, 10, 2, 2);
+                g.FillRectangle(Brushes.Black, 60, 10, 3, 3);
+                g.FillRectangle(Brushes.Black, 110, 10, 4, 4);
+                g.FillRectangle(Brushes.Black, 50, 100, 40, 40);
+            }
+            Assert.True(form.FileLoadImage(MakeFile("bw.tif", RasterImageFormat.CcittGroup4, 1, page)));
+            Assert.Equal(1, Info.BitsPerPixel);
+            Click("buttonItemDespeckle2x2");
+            Bitmap b = Shown();
+            Assert.False(Dark(b, 10, 10));
+            Assert.True(Dark(b, 61, 11));
+            Click("buttonItemDespeckle3x3");
+            b = Shown();
+            Assert.False(Dark(b, 61, 11));
+            Assert.True(Dark(b, 111, 11));
+            Click("buttonItemDespeckle4x4");
+            b = Shown();
+            Assert.False(Dark(b, 111, 11));
+            Assert.True(Dark(b, 70, 120));
+        }
+
+        [Fact]
+        public void Zoom_ButtonsSliderAndRightClick()
+        {
+            Open(Page(300, 200, 300));
+            SliderItem slider = Get<SliderItem>("sliderItemZoom");
+            Click("buttonItemZoomMinus");
+            Assert.Equal(90, Image.ZoomValue);
+            Assert.Equal(90, slider.Value);
+            Click("buttonItemZoomPlus");
+            Click("buttonItemZoomPlus");
+            Assert.Equal(110, Image.ZoomValue);
+            Click("buttonItemZoomFull");
+            Assert.Equal(100, Image.ZoomValue);
+            slider.Value = 250;
+            Assert.Equal(250, Image.ZoomValue);
+            Assert.Equal("250 %", slider.Text);
+
+            Click("buttonItemCrop");
+            Drag(new Point(50, 50), new Point(50, 50), MouseButtons.Right);
+            Assert.Equal(100, Image.ZoomValue);
+            Assert.Equal(InteractiveMode.Zoom, Image.InteractiveMode);
+            Assert.Equal("Zoom", Status(1));
+        }
+
+        #endregion
+// @@TESTS@@
+    }
+}
