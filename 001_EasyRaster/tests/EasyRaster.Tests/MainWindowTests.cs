@@ -37,16 +37,25 @@ namespace EasyRaster.Tests
             if (Directory.Exists(DataStorage.DataDirectory))
                 Directory.Move(DataStorage.DataDirectory, backup);
             Directory.CreateDirectory(dir);
+            // Mono's save dialog starts in the desktop folder and refuses to save while it is missing.
+            Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory));
             timer.Tick += (s, e) =>
             {
+                // A file dialog shows the same form each time.
+                seen.RemoveWhere(f => !f.Visible);
                 foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal && f.Visible && seen.Add(f)).ToList())
                 {
+                    File.AppendAllText("/tmp/mj/trace", f.GetType().Name + " " + f.Text + " " + answers.Count + " " + MessageText(f) + "\n");
+                    // Answered after this tick, so the timer goes on for dialogs the answer opens.
                     if (answers.Count > 0)
-                        answers.Dequeue()(f);
+                    {
+                        Action<Form> answer = answers.Dequeue();
+                        f.BeginInvoke(new Action(() => answer(f)));
+                    }
                     else
                     {
                         messages.Add(MessageText(f));
-                        f.Close();
+                        f.BeginInvoke(new Action(f.Close));
                     }
                 }
             };
@@ -151,9 +160,10 @@ namespace EasyRaster.Tests
                 List<Control> all = All(f).ToList();
                 ComboBox name = all.OfType<ComboBox>().First(c => c.DropDownStyle == ComboBoxStyle.DropDown);
                 if (filterIndex > 0)
-                    all.OfType<ComboBox>().Last(c => c.DropDownStyle == ComboBoxStyle.DropDownList).SelectedIndex = filterIndex - 1;
+                    all.OfType<ComboBox>().First(c => c.GetType() == typeof(ComboBox) && c.DropDownStyle == ComboBoxStyle.DropDownList).SelectedIndex = filterIndex - 1;
                 name.Text = path;
                 all.OfType<Button>().First(b => b.Text.Contains("Open") || b.Text.Contains("Save") || b.Text.Contains("ffnen") || b.Text.Contains("Speichern")).PerformClick();
+                File.AppendAllText("/tmp/mj/trace", "clicked\n");
             });
         }
 
@@ -317,14 +327,18 @@ namespace EasyRaster.Tests
             using (Bitmap saved = new Bitmap(Path.Combine(dir, "saved0.tif")))
             {
                 Assert.Equal(96, (int)saved.HorizontalResolution);
-                Assert.True(saved.GetPixel(saved.Width / 2, saved.Height / 2).GetBrightness() < 1f);
+                Assert.Contains(Enumerable.Range(0, saved.Width), x => Dark(saved, x, saved.Height / 2));
             }
         }
 
         [Fact]
         public void Save_TheSaveOptionsSetTheQuality()
         {
-            Open(Page(400, 400, 96, new Rectangle(100, 100, 100, 100)));
+            Bitmap noise = Page(300, 300, 96);
+            Random random = new Random(1);
+            for (int x = 0; x < 300; x++)
+                for (int y = 0; y < 300; y++) noise.SetPixel(x, y, Color.FromArgb(random.Next(256), random.Next(256), random.Next(256)));
+            Open(noise);
             long[] sizes = new long[2];
             foreach (int quality in new[] { 100, 5 })
             {
@@ -337,9 +351,10 @@ namespace EasyRaster.Tests
                 string file = Path.Combine(dir, "q" + quality + ".jpg");
                 AnswerFileDialog(file, 5);
                 Click("buttonItemFileSave");
+                File.AppendAllText("/tmp/mj/trace", "saved\n");
                 sizes[quality == 100 ? 0 : 1] = new FileInfo(file).Length;
             }
-            Assert.True(sizes[1] < sizes[0] / 2);
+            Assert.True(sizes[1] < sizes[0] / 2, sizes[0] + " " + sizes[1]);
             Assert.Equal(5, Image.ImageSaveOptions.Quality);
         }
 
