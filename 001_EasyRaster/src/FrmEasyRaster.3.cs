@@ -278,10 +278,10 @@ namespace EasyRaster
         {
             if (e.KeyCode == Keys.Space)
             {
-                if (this.imageControl.InteractiveMode == InteractiveMode.CropFrame)
+                if (this.imageControl.InteractiveMode == InteractiveMode.CropFrame || this.imageControl.InteractiveMode == InteractiveMode.ClipFrame)
                 {
-                    // In CropFrame mode, each Space release switches which corner of the
-                    // crop frame follows the mouse directly.
+                    // In the frame modes (the DIN frame uses ClipFrame), each Space release switches
+                    // which corner of the crop frame follows the mouse directly.
                     this.imageControl.DirectCropFrameRightBottom = !this.imageControl.DirectCropFrameRightBottom;
                 }
                 e.Handled = true;

@@ -116,6 +116,14 @@ namespace DevComponents.DotNetBar.Controls
     {
         public eDotNetBarStyle Style { get; set; }
 
+        /// <summary>As in Windows, typed text that matches no item leaves no item selected.</summary>
+        protected override void OnTextChanged(EventArgs e)
+        {
+            base.OnTextChanged(e);
+            string text = Text;
+            if (SelectedIndex >= 0 && FindStringExact(text) < 0) { SelectedIndex = -1; Text = text; }
+        }
+
         protected override void OnDrawItem(DrawItemEventArgs e)
         {
             e.DrawBackground();

@@ -50,7 +50,11 @@ namespace EasyRaster.Tests
                     if (answers.Count > 0)
                     {
                         Action<Form> answer = answers.Dequeue();
-                        f.BeginInvoke(new Action(() => answer(f)));
+                        f.BeginInvoke(new Action(() =>
+                        {
+                            try { answer(f); }
+                            catch (Exception ex) { messages.Add("Test: " + ex.Message); f.Close(); }
+                        }));
                     }
                     else
                     {
@@ -264,7 +268,10 @@ namespace EasyRaster.Tests
             Click("buttonItemFileOpen");
             Assert.Equal(jpg, Info.Path);
             Assert.Equal(1, Pages);
-            Assert.Equal(EnumHelper.DinFormatToString(DinFormat.DinA5), Get<ComboBoxItem>("comboBoxItemScaleImageDIN").SelectedItem);
+            Assert.Equal(RasterImageFormat.Jpeg, Info.ImageFormat);
+            // GDI+ under Mono keeps no JPEG resolution: the page comes back at 96 dpi.
+            Assert.Equal((int)Info.ResolutionX, Get<ComboBoxItem>("comboBoxItemScaleImageDPI").SelectedItem);
+            Assert.Equal(EnumHelper.DinFormatToString(Info.DinFormat), Get<ComboBoxItem>("comboBoxItemScaleImageDIN").SelectedItem);
             Assert.Empty(messages);
         }
 
@@ -446,17 +453,18 @@ namespace EasyRaster.Tests
             Click("buttonItemRotate90");
             Bitmap b = Shown();
             Assert.Equal(new Size(200, 300), b.Size);
-            Assert.True(Dark(b, 190, 10));
+            Assert.True(Dark(b, 190, 10), "90");
             Click("buttonItemRotate180");
-            Assert.True(Dark(Shown(), 10, 290));
+            Assert.True(Dark(Shown(), 10, 290), "180");
             Click("buttonItemRotate270");
             b = Shown();
             Assert.Equal(new Size(300, 200), b.Size);
-            Assert.True(Dark(b, 290, 190));
+            Assert.True(Dark(b, 290, 190), "270");
             Click("buttonItemFlipHorizontal");
-            Assert.True(Dark(Shown(), 10, 190));
+            b = Shown();
+            Assert.True(Dark(b, 10, 190), "H " + string.Join("; ", messages) + Dark(b, 10, 10) + Dark(b, 290, 10) + Dark(b, 290, 190));
             Click("buttonItemFlipVertical");
-            Assert.True(Dark(Shown(), 10, 10));
+            Assert.True(Dark(Shown(), 10, 10), "V");
         }
 
         [Fact]
@@ -480,7 +488,7 @@ namespace EasyRaster.Tests
             Assert.Equal(250, Info.ResolutionX);
 
             int width = Info.Width;
-            factor.Text = "0,5";
+            factor.Text = 0.5f.ToString();
             Raise(factor.ComboBoxEx, "OnKeyUp", new KeyEventArgs(Keys.Return));
             Assert.InRange(Info.Width, width / 2 - 1, width / 2 + 1);
 
