@@ -45,7 +45,6 @@ namespace EasyRaster.Tests
                 seen.RemoveWhere(f => !f.Visible);
                 foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal && f.Visible && seen.Add(f)).ToList())
                 {
-                    File.AppendAllText("/tmp/mj/trace", f.GetType().Name + " " + f.Text + " " + answers.Count + " " + MessageText(f) + "\n");
                     // Answered after this tick, so the timer goes on for dialogs the answer opens.
                     if (answers.Count > 0)
                     {
@@ -167,7 +166,6 @@ namespace EasyRaster.Tests
                     all.OfType<ComboBox>().First(c => c.GetType() == typeof(ComboBox) && c.DropDownStyle == ComboBoxStyle.DropDownList).SelectedIndex = filterIndex - 1;
                 name.Text = path;
                 all.OfType<Button>().First(b => b.Text.Contains("Open") || b.Text.Contains("Save") || b.Text.Contains("ffnen") || b.Text.Contains("Speichern")).PerformClick();
-                File.AppendAllText("/tmp/mj/trace", "clicked\n");
             });
         }
 
@@ -180,6 +178,12 @@ namespace EasyRaster.Tests
         private static void ClickIn(Form f, string button)
         {
             Field<Button>(f, button).PerformClick();
+        }
+
+        private static void Check(Form f, string box, bool check)
+        {
+            object control = f.GetType().GetField(box, Any).GetValue(f);
+            control.GetType().GetProperty("Checked").SetValue(control, check);
         }
 
         private string Status(int n)
@@ -358,7 +362,6 @@ namespace EasyRaster.Tests
                 string file = Path.Combine(dir, "q" + quality + ".jpg");
                 AnswerFileDialog(file, 5);
                 Click("buttonItemFileSave");
-                File.AppendAllText("/tmp/mj/trace", "saved\n");
                 sizes[quality == 100 ? 0 : 1] = new FileInfo(file).Length;
             }
             Assert.True(sizes[1] < sizes[0] / 2, sizes[0] + " " + sizes[1]);
@@ -554,6 +557,212 @@ namespace EasyRaster.Tests
         }
 
         #endregion
-// @@TESTS@@
+        #region Toolbar
+
+        [Fact]
+        public void Toolbar_F1ToF12_EachRunsItsCommand()
+        {
+            Open(Page(300, 200, 300, new Rectangle(0, 0, 50, 30)));
+            Press(Keys.F7);
+            Assert.True(Dark(Shown(), 190, 10));
+            Press(Keys.F5);
+            Assert.True(Dark(Shown(), 10, 290));
+            Press(Keys.F6);
+            Assert.True(Dark(Shown(), 290, 190));
+            Press(Keys.F4);
+            Assert.True(Dark(Shown(), 10, 190));
+            Press(Keys.F1);
+            Assert.Equal(300, Info.Width);
+
+            Press(Keys.F2);
+            Assert.Equal(InteractiveMode.Rotate, Image.InteractiveMode);
+            Assert.Equal("Ausrichten", Status(1));
+            Press(Keys.F3);
+            Assert.Equal(InteractiveMode.CropFree, Image.InteractiveMode);
+            Assert.Equal("Beschneiden", Status(1));
+            Image.ZoomValue = 200;
+            Press(Keys.F12);
+            Assert.Equal(100, Image.ZoomValue);
+
+            Bitmap page = Page(200, 200, 300);
+            using (Graphics g = Graphics.FromImage(page))
+                for (int n = 1; n <= 4; n++) g.FillRectangle(Brushes.Black, n * 40, 10, n, n);
+            Assert.True(form.FileLoadImage(MakeFile("bw.tif", RasterImageFormat.CcittGroup4, 1, page)));
+            for (int n = 1; n <= 4; n++)
+            {
+                Assert.True(Dark(Shown(), n * 40, 10));
+                Press(Keys.F7 + n);
+                Assert.False(Dark(Shown(), n * 40, 10));
+            }
+            Assert.Empty(messages);
+        }
+
+        [Fact]
+        public void Toolbar_ThePropertiesDialogsChangeTheCommandsWhichAreKeptForTheNextStart()
+        {
+            Assert.True(form.FileLoadImage(MakeFile("bw.tif", RasterImageFormat.CcittGroup4, 1, Page(100, 100, 300))));
+            answers.Enqueue(f =>
+            {
+                Check(f, "checkBoxUsePickPoints", false);
+                Check(f, "checkBoxAutoDeskew", true);
+                Check(f, "radioButtonEstimateAngle", true);
+                ClickIn(f, "buttonOK");
+            });
+            Click("buttonItemCommandDeskewCfg");
+            answers.Enqueue(f =>
+            {
+                Field<DevComponents.Editors.IntegerInput>(f, "integerInputMaxDotWidth").Value = 6;
+                ClickIn(f, "buttonOK");
+            });
+            Click("buttonItemCommandDespeckle2Cfg");
+            answers.Enqueue(f => ClickIn(f, "buttonCancel"));
+            Click("buttonItemCommandCropCfg");
+            Assert.Empty(messages);
+            Assert.Equal(InteractiveMode.Zoom, Image.InteractiveMode);
+
+            Restart();
+            Assert.Contains("MaxDotWidth", File.ReadAllText(DataStorage.PathToolCommands));
+            Dictionary<ButtonX, IWorkStep> commands = Get<Dictionary<ButtonX, IWorkStep>>("toolButtonToCommand");
+            Deskew deskew = (Deskew)commands[Get<ButtonX>("buttonCommandDeskew")];
+            Assert.False(deskew.UsePickPoints);
+            Assert.True(deskew.AutoDeskew);
+            Assert.True(deskew.EstimateAngle);
+            Assert.Equal(6, ((Despeckle)commands[Get<ButtonX>("buttonCommandDespeckle2")]).MaxDotWidth);
+            Assert.True(((Crop)commands[Get<ButtonX>("buttonCommandCrop")]).UsePickPoints);
+        }
+
+        #endregion
+
+        #region Settings, help, status bar
+
+        [Fact]
+        public void Settings_GlobalZoomIsEditedAndKeptAcrossARestart()
+        {
+            Zoom all = GlobalZoom.Instance.GetActiveZoom(ZoomRegion.All);
+            int width = all.Width;
+            answers.Enqueue(f =>
+            {
+                ClickIn(f, "buttonZoomAll");
+                ClickIn(f, "buttonOK");
+            });
+            answers.Enqueue(f =>
+            {
+                Control zoom = All(f).OfType<ZoomControl>().Single();
+                zoom.Size = new Size(464, 364);
+                Raise(zoom, "OnMouseEnter", EventArgs.Empty);
+                Raise(zoom, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, 32, 32, 0));
+                Raise(zoom, "OnMouseMove", new MouseEventArgs(MouseButtons.Left, 0, 232, 182, 0));
+                Raise(zoom, "OnMouseUp", new MouseEventArgs(MouseButtons.Left, 1, 232, 182, 0));
+                ClickIn(f, "buttonOK");
+            });
+            Click("buttonItemConfigGlobalZoom");
+            Assert.Empty(messages);
+            all = GlobalZoom.Instance.GetActiveZoom(ZoomRegion.All);
+            Assert.NotEqual(width, all.Width);
+            int changed = all.Width;
+
+            form.Close();
+            GlobalZoom.Instance.InitDefault();
+            Start();
+            Assert.Equal(changed, GlobalZoom.Instance.GetActiveZoom(ZoomRegion.All).Width);
+        }
+
+        [Fact]
+        public void Settings_APaperFormatIsAddedRenamedAndKeptAcrossARestart()
+        {
+            int count = form.PaperFormats.Count;
+            answers.Enqueue(f =>
+            {
+                ClickIn(f, "buttonNew");
+                DevComponents.Editors.DoubleInput width = Field<DevComponents.Editors.DoubleInput>(f, "doubleInputWidth");
+                width.Value = 300;
+                Raise(width, "OnValidated", EventArgs.Empty);
+                ClickIn(f, "buttonRename");
+                ClickIn(f, "buttonOK");
+            });
+            answers.Enqueue(f =>
+            {
+                ((UI.FrmTextInput)f).TheText = "Plan";
+                ClickIn(f, "buttonOK");
+            });
+            answers.Enqueue(f =>
+            {
+                Assert.Equal("Plan", ((UI.FrmTextInput)f).TheText);
+                ((UI.FrmTextInput)f).TheText = "Plan A";
+                ClickIn(f, "buttonOK");
+            });
+            Click("buttonItemConfigPaperFormats");
+            Assert.Empty(messages);
+
+            Restart();
+            Assert.Equal(count + 1, form.PaperFormats.Count);
+            PaperFormat plan = form.PaperFormats.ToArray().Single(p => p.Name == "Plan A");
+            Assert.Equal(300, plan.Width);
+        }
+
+        [Fact]
+        public void Settings_ColourSchemeAndColourAreKeptAcrossARestart()
+        {
+            try
+            {
+                Get<ComboBoxItem>("comboBoxItemThemes").SelectedItem = eStyle.Office2007Black;
+                Get<ColorPickerDropDown>("colorPickerDropDownColors").SelectedColor = Color.FromArgb(200, 30, 40);
+                Assert.Equal(eStyle.Office2007Black, Get<StyleManager>("styleManager1").ManagerStyle);
+
+                form.Close();
+                Properties.Settings.Default.Reload();
+                Start();
+                Assert.Equal(eStyle.Office2007Black, Get<StyleManager>("styleManager1").ManagerStyle);
+                Assert.Equal(Color.FromArgb(200, 30, 40).ToArgb(), Get<StyleManager>("styleManager1").ManagerColorTint.ToArgb());
+                Assert.Equal(eStyle.Office2007Black, Get<ComboBoxItem>("comboBoxItemThemes").SelectedItem);
+            }
+            finally
+            {
+                Properties.Settings.Default.Reset();
+            }
+        }
+
+        [Fact]
+        public void Info_ShowsProductAndVersion_Help_EndsInTheCodesMessage()
+        {
+            string texts = null;
+            answers.Enqueue(f =>
+            {
+                texts = string.Join("|", All(f).Select(c => c.Text));
+                f.Close();
+            });
+            Click("buttonItemInfo");
+            Assert.Contains("easyRaster 1.0", texts);
+
+            Click("buttonItemHelp");
+            Assert.StartsWith("Fehler beim Öffnen des Handbuches:\n", Assert.Single(messages));
+        }
+
+        [Fact]
+        public void StatusBar_ShowsModeWorkAndWorkflow_TheProgressBarMovesAndEscCancels()
+        {
+            Assert.Equal("Bereit", Status(1));
+            Assert.Equal("Manuell", Status(2));
+            Assert.Equal("", Status(3));
+            Open(Page(1200, 800, 300));
+            List<int> values = new List<int>();
+            Image.Progress += (s, e) => values.Add(Get<ProgressBarItem>("progressBarItem").Value);
+            Click("buttonItemRotate90");
+            Assert.Equal(new[] { 0, 100 }, values);
+            Assert.Equal(800, Info.Width);
+
+            // Esc pressed while the command runs (the image control is busy) cancels it.
+            bool escape = true;
+            Image.Busy += (s, e) => { if (escape) { escape = false; Press(Keys.Escape); } };
+            Click("buttonItemRotate90");
+            Assert.Equal(800, Info.Width);
+            Assert.Equal("Aktion wurde abgebrochen", Assert.Single(messages));
+            Click("buttonItemRotate90");
+            Assert.Equal(1200, Info.Width);
+            Assert.Equal(0, Get<ProgressBarItem>("progressBarItem").Value);
+        }
+
+        #endregion
+
     }
 }
