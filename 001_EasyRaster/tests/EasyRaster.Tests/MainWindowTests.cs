@@ -41,10 +41,10 @@ namespace EasyRaster.Tests
             Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory));
             timer.Tick += (s, e) =>
             {
-                // A file dialog shows the same form each time.
-                seen.RemoveWhere(f => !f.Visible);
                 foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal && f.Visible && seen.Add(f)).ToList())
                 {
+                    // A file dialog shows the same form each time: it is new again once hidden.
+                    f.VisibleChanged += (o, a) => { if (!f.Visible) seen.Remove(f); };
                     // Answered after this tick, so the timer goes on for dialogs the answer opens.
                     if (answers.Count > 0)
                     {
