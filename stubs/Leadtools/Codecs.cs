@@ -144,7 +144,8 @@ namespace Leadtools.Codecs
                     using (var src = System.Drawing.Image.FromFile(fileName))
                     {
                         int bpp = System.Drawing.Image.GetPixelFormatSize(src.PixelFormat);
-                        add(RasterImage.Copy(src), bpp == 32 ? 24 : bpp, Dpi(src.HorizontalResolution), Dpi(src.VerticalResolution));
+                        int[] jfif = format == RasterImageFormat.Jpeg ? JfifDensity(fileName, null) : null;
+                        add(RasterImage.Copy(src), bpp == 32 ? 24 : bpp, jfif?[0] ?? Dpi(src.HorizontalResolution), jfif?[1] ?? Dpi(src.VerticalResolution));
                     }
                     break;
                 default:
@@ -170,7 +171,7 @@ namespace Leadtools.Codecs
                         if (format == RasterImageFormat.Png) b.Save(fileName, ImageFormat.Png);
                         else if (format == RasterImageFormat.Bmp) b.Save(fileName, ImageFormat.Bmp);
                         else if (format == RasterImageFormat.Gif) b.Save(fileName, ImageFormat.Gif);
-                        else SaveJpeg(b, fileName, quality);
+                        else { SaveJpeg(b, fileName, quality); JfifDensity(fileName, new[] { image.XResolution, image.YResolution }); }
                     }
                     break;
                 default:
@@ -338,6 +339,20 @@ namespace Leadtools.Codecs
         }
         static int Field(Tiff t, TiffTag tag, int fallback) { FieldValue[] v = t.GetField(tag); return v == null ? fallback : v[0].ToInt(); }
         static float FieldF(Tiff t, TiffTag tag) { FieldValue[] v = t.GetField(tag); return v == null ? 96 : v[0].ToFloat(); }
+        /// <summary>Reads (density null) or writes the dpi in a JPEG's JFIF header, which libgdiplus neither reads nor writes.</summary>
+        static int[] JfifDensity(string fileName, int[] density)
+        {
+            byte[] b = File.ReadAllBytes(fileName);
+            if (b.Length < 18 || b[2] != 0xFF || b[3] != 0xE0 || System.Text.Encoding.ASCII.GetString(b, 6, 5) != "JFIF\0") return null;
+            if (density == null)
+            {
+                double f = b[13] == 1 ? 1 : b[13] == 2 ? 2.54 : 0;
+                return f == 0 ? null : new[] { (int)Math.Round((b[14] << 8 | b[15]) * f), (int)Math.Round((b[16] << 8 | b[17]) * f) };
+            }
+            b[13] = 1; b[14] = (byte)(density[0] >> 8); b[15] = (byte)density[0]; b[16] = (byte)(density[1] >> 8); b[17] = (byte)density[1];
+            File.WriteAllBytes(fileName, b);
+            return density;
+        }
         static int Dpi(float resolution) { return resolution > 0 ? (int)Math.Round(resolution) : 96; }
     }
 }

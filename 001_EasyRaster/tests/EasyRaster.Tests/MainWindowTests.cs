@@ -273,9 +273,8 @@ namespace EasyRaster.Tests
             Assert.Equal(jpg, Info.Path);
             Assert.Equal(1, Pages);
             Assert.Equal(RasterImageFormat.Jpeg, Info.ImageFormat);
-            // GDI+ under Mono keeps no JPEG resolution: the page comes back at 96 dpi.
-            Assert.Equal((int)Info.ResolutionX, Get<ComboBoxItem>("comboBoxItemScaleImageDPI").SelectedItem);
-            Assert.Equal(EnumHelper.DinFormatToString(Info.DinFormat), Get<ComboBoxItem>("comboBoxItemScaleImageDIN").SelectedItem);
+            Assert.Equal(150, Get<ComboBoxItem>("comboBoxItemScaleImageDPI").SelectedItem);
+            Assert.Equal(EnumHelper.DinFormatToString(DinFormat.DinA5), Get<ComboBoxItem>("comboBoxItemScaleImageDIN").SelectedItem);
             Assert.Empty(messages);
         }
 

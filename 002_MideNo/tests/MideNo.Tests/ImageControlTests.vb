@@ -269,6 +269,7 @@ Public Class ImageControlTests
         _Control.LoadImage(large)
         Assert.Equal(RasterImageFormat.Jpeg, _Control.ImageInfo.ImageFormat)
         Assert.Equal(300, _Control.ImageInfo.Width)
+        Assert.Equal(300, _Control.ImageInfo.ResolutionX)
     End Sub
 
     <Fact>
