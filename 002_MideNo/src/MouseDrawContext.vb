@@ -34,6 +34,17 @@ Public Class MouseDrawContext : Inherits Form
     ' Members
     Private _ParentControl As RasterImageViewer = Nothing
     Private _ParentForm As Form = Nothing
+    ' Layered windows (TransparencyKey, click-through) exist only on Windows; elsewhere (Mono on X11)
+    ' the overlay would cover the viewer in opaque Silver and take its clicks, so it stays hidden
+    ' and the selection is painted onto the viewer itself.
+    Private Shared ReadOnly _Layered As Boolean = Environment.OSVersion.Platform = PlatformID.Win32NT
+
+    ''' <summary>
+    ''' Repaints the overlay, or the viewer where there is no overlay.
+    ''' </summary>
+    Public Shadows Sub Invalidate()
+        If _Layered OrElse _ParentControl Is Nothing Then MyBase.Invalidate() Else _ParentControl.Invalidate()
+    End Sub
 
     ''' <summary>
     ''' Konstruktor.
@@ -75,6 +86,7 @@ Public Class MouseDrawContext : Inherits Form
         ' Shown is raised only on the form's first display, so the overlay appears together with
         ' its parent.
         AddHandler _ParentForm.Shown, AddressOf ParentForm_Shown
+        If Not _Layered Then AddHandler _ParentControl.Paint, Sub(sender, e) OnPaint(e)
         ' Das Elternformular als "Besitzer" des Overlays setzen - das soll sicherstellen,
         ' dass das Overlay immer über dem Elternformular angezeigt wird.
         Owner = _ParentForm
@@ -107,7 +119,7 @@ Public Class MouseDrawContext : Inherits Form
     ''' <param name="e">Event-Argumente.</param>
     Private Sub ParentForm_Shown(sender As Object, e As EventArgs)
         ' Overlay anzeigen, falls es versteckt war
-        Me.Visible = True
+        Me.Visible = _Layered
         ' Client origin of the viewer in screen coordinates, because the overlay is a top-level
         ' window. For example, a viewer at (10,40) in a form whose client area starts at (200,130)
         ' gives (210,170).

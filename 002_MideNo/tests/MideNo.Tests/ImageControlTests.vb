@@ -311,6 +311,27 @@ Public Class ImageControlTests
     End Sub
 
     <Fact>
+    Public Sub Viewer_OnAShownForm_PaintsThePageAndTheMouseCrossOverIt()
+        Using form As New Form With {.Size = New Size(800, 600)}
+            _Control.Dock = DockStyle.Fill
+            form.Controls.Add(_Control)
+            form.Show()
+            Load(Page(300, 200, 300))
+            Dim viewer = _Control.Controls.OfType(Of RasterImageViewer)().Single()
+            Dim center = viewer.ImageToViewerPoint(New Point(150, 100), False)
+            Mouse(viewer, "OnMouseEnter")
+            Mouse(viewer, "OnMouseMove", center.X, center.Y)
+
+            Using b As New Bitmap(viewer.Width, viewer.Height)
+                viewer.DrawToBitmap(b, New Rectangle(Point.Empty, b.Size))
+                Dim corner = viewer.ImageToViewerPoint(New Point(5, 5), False)
+                Assert.False(Dark(b, corner.X, corner.Y))
+                Assert.True(Enumerable.Range(center.X + 10, 40).Any(Function(x) Dark(b, x, center.Y)))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Progress_CancelLeavesTheImageUnchanged()
         Load(Page(300, 200, 300))
         Dim reported = False
