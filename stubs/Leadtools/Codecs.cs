@@ -301,7 +301,7 @@ namespace Leadtools.Codecs
             string text = System.Text.Encoding.ASCII.GetString(head), ext = Path.GetExtension(fileName).ToLowerInvariant();
             if (text.StartsWith("II*\0") || text.StartsWith("MM\0*")) return RasterImageFormat.Tif;
             if (head[0] == 0xFF && head[1] == 0xD8) return RasterImageFormat.Jpeg;
-            if (text.StartsWith("\x89PNG")) return RasterImageFormat.Png;
+            if (head[0] == 0x89 && text.Substring(1, 3) == "PNG") return RasterImageFormat.Png;
             if (text.StartsWith("BM")) return RasterImageFormat.Bmp;
             if (text.StartsWith("GIF8")) return RasterImageFormat.Gif;
             if (text.StartsWith("%PDF")) return RasterImageFormat.RasPdf;
