@@ -19,91 +19,25 @@ namespace EasyRaster.Tests
 {
     /// <summary>
     /// The jobs of the main window, each through the ribbon item, toolbar button or key the user
-    /// takes, on images the tests make. The data folder is moved aside for each test and put back
-    /// after; modal dialogs are answered (or closed) from a timer, their texts kept.
+    /// takes, on images the tests make.
     /// </summary>
-    public class MainWindowTests : IDisposable
+    public class MainWindowTests : WindowTestBase
     {
-        private const BindingFlags Any = BindingFlags.Instance | BindingFlags.Static | BindingFlags.Public | BindingFlags.NonPublic;
-        private readonly string backup = DataStorage.DataDirectory + ".test-" + Guid.NewGuid().ToString("N");
-        private readonly string dir = Path.Combine(Path.GetTempPath(), "easyraster-test-" + Guid.NewGuid().ToString("N"));
-        private readonly List<string> messages = new List<string>();
-        private readonly Queue<Action<Form>> answers = new Queue<Action<Form>>();
-        private readonly HashSet<Form> seen = new HashSet<Form>();
-        private readonly Timer timer = new Timer { Interval = 50 };
-        private FrmEasyRaster form;
-
         public MainWindowTests()
         {
-            if (Directory.Exists(DataStorage.DataDirectory))
-                Directory.Move(DataStorage.DataDirectory, backup);
-            Directory.CreateDirectory(dir);
             // Mono's save dialog starts in the desktop folder and refuses to save while it is missing.
             Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory));
-            timer.Tick += (s, e) =>
-            {
-                foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal && f.Visible && seen.Add(f)).ToList())
-                {
-                    // A file dialog shows the same form each time: it is new again once hidden.
-                    f.VisibleChanged += (o, a) => { if (!f.Visible) seen.Remove(f); };
-                    // Answered after this tick, so the timer goes on for dialogs the answer opens.
-                    if (answers.Count > 0)
-                    {
-                        Action<Form> answer = answers.Dequeue();
-                        f.BeginInvoke(new Action(() =>
-                        {
-                            try { answer(f); }
-                            catch (Exception ex) { messages.Add("Test: " + ex.Message); f.Close(); }
-                        }));
-                    }
-                    else
-                    {
-                        messages.Add(MessageText(f));
-                        f.BeginInvoke(new Action(f.Close));
-                    }
-                }
-            };
-            timer.Start();
-            Start();
-        }
-
-        public void Dispose()
-        {
-            if (form != null && !form.IsDisposed)
-            {
-                form.Close();
-                form.Dispose();
-            }
-            timer.Dispose();
-            if (Directory.Exists(DataStorage.DataDirectory))
-                Directory.Delete(DataStorage.DataDirectory, true);
-            if (Directory.Exists(backup))
-                Directory.Move(backup, DataStorage.DataDirectory);
-            Directory.Delete(dir, true);
+            OpenMainWindow();
         }
 
         #region Helpers
-
-        /// <summary>Starts the program's main window as Program.Main does and lets it load.</summary>
-        private void Start()
-        {
-            form = Program.CreateMainForm();
-            form.Show();
-            Application.DoEvents();
-        }
 
         /// <summary>Closes the main window (saving its data) and starts it again.</summary>
         private void Restart()
         {
             form.Close();
             form.Dispose();
-            Start();
-        }
-
-        private static string MessageText(Form f)
-        {
-            FieldInfo text = f.GetType().GetField("msgbox_text", Any);
-            return text != null ? (string)text.GetValue(f) : f.Text;
+            OpenMainWindow();
         }
 
         private T Get<T>(string field)
@@ -209,11 +143,6 @@ namespace EasyRaster.Tests
         }
 
         private int Pages { get { return All(Image).OfType<ListView>().Single().Items.Count; } }
-
-        private static IEnumerable<Control> All(Control control)
-        {
-            return control.Controls.Cast<Control>().SelectMany(c => new[] { c }.Concat(All(c)));
-        }
 
         /// <summary>A white page with a black block, at the given resolution.</summary>
         private static Bitmap Page(int width, int height, int dpi, Rectangle? block = null)
@@ -666,7 +595,7 @@ namespace EasyRaster.Tests
 
             form.Close();
             GlobalZoom.Instance.InitDefault();
-            Start();
+            OpenMainWindow();
             Assert.Equal(changed, GlobalZoom.Instance.GetActiveZoom(ZoomRegion.All).Width);
         }
 
@@ -714,7 +643,7 @@ namespace EasyRaster.Tests
 
                 form.Close();
                 Properties.Settings.Default.Reload();
-                Start();
+                OpenMainWindow();
                 Assert.Equal(eStyle.Office2007Black, Get<StyleManager>("styleManager1").ManagerStyle);
                 Assert.Equal(Color.FromArgb(200, 30, 40).ToArgb(), Get<StyleManager>("styleManager1").ManagerColorTint.ToArgb());
                 Assert.Equal(eStyle.Office2007Black, Get<ComboBoxItem>("comboBoxItemThemes").SelectedItem);

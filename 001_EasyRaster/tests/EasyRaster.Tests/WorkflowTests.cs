@@ -21,77 +21,23 @@ namespace EasyRaster.Tests
 {
     /// <summary>
     /// Workflows as the user builds and runs them: the workflow manager and configurator, the
-    /// step dialogs, and runs in the main window on images the tests make. The data folder is
-    /// moved aside for each test and put back after; modal dialogs are answered from a timer
-    /// (in queue order; an unexpected one is closed and its text kept).
+    /// step dialogs, and runs in the main window on images the tests make.
     /// </summary>
-    public class WorkflowTests : IDisposable
+    public class WorkflowTests : WindowTestBase
     {
-        private const BindingFlags Any = BindingFlags.Instance | BindingFlags.Static | BindingFlags.Public | BindingFlags.NonPublic;
-        private readonly string backup = DataStorage.DataDirectory + ".test-" + Guid.NewGuid().ToString("N");
-        private readonly string dir = Path.Combine(Path.GetTempPath(), "easyraster-wftest-" + Guid.NewGuid().ToString("N"));
-        private readonly List<string> messages = new List<string>();
-        private readonly Queue<Action<Form>> answers = new Queue<Action<Form>>();
-        private readonly HashSet<Form> seen = new HashSet<Form>();
-        private readonly Timer timer = new Timer { Interval = 50 };
-        private FrmEasyRaster form;
-
         public WorkflowTests()
         {
-            if (Directory.Exists(DataStorage.DataDirectory))
-                Directory.Move(DataStorage.DataDirectory, backup);
-            Directory.CreateDirectory(dir);
-            timer.Tick += (s, e) =>
-            {
-                foreach (Form f in Application.OpenForms.Cast<Form>().Where(f => f.Modal && f.Visible && seen.Add(f)).ToList())
-                {
-                    if (answers.Count > 0)
-                    {
-                        // posted, so that dialogs the answer opens get answered too
-                        Action<Form> answer = answers.Dequeue();
-                        f.BeginInvoke(new Action(() =>
-                        {
-                            try { answer(f); }
-                            catch (Exception ex) { messages.Add("answer failed: " + ex); f.Close(); }
-                        }));
-                    }
-                    else
-                    {
-                        messages.Add(MessageText(f));
-                        f.Close();
-                    }
-                }
-            };
-            timer.Start();
-            form = Program.CreateMainForm();
-            form.Show();
-            Application.DoEvents();
+            OpenMainWindow();
         }
 
-        public void Dispose()
+        public override void Dispose()
         {
-            if (form != null && !form.IsDisposed)
-            {
-                if (form.Workflow != null && (form.Workflow.WorkflowStatus == WorkflowStatus.Started || form.Workflow.WorkflowStatus == WorkflowStatus.Paused))
-                    Call(Get<WorkflowController>(form, "workflowController"), "WorkflowStop");
-                form.Close();
-                form.Dispose();
-            }
-            timer.Dispose();
-            if (Directory.Exists(DataStorage.DataDirectory))
-                Directory.Delete(DataStorage.DataDirectory, true);
-            if (Directory.Exists(backup))
-                Directory.Move(backup, DataStorage.DataDirectory);
-            Directory.Delete(dir, true);
+            if (form != null && !form.IsDisposed && form.Workflow != null && (form.Workflow.WorkflowStatus == WorkflowStatus.Started || form.Workflow.WorkflowStatus == WorkflowStatus.Paused))
+                Call(Get<WorkflowController>(form, "workflowController"), "WorkflowStop");
+            base.Dispose();
         }
 
         #region Helpers
-
-        private static string MessageText(Form f)
-        {
-            FieldInfo text = f.GetType().GetField("msgbox_text", Any);
-            return text != null ? (string)text.GetValue(f) : f.Text;
-        }
 
         private static T Get<T>(object o, string field)
         {
@@ -101,11 +47,6 @@ namespace EasyRaster.Tests
         private static void Call(object o, string method, params object[] args)
         {
             o.GetType().GetMethod(method, Any).Invoke(o, args);
-        }
-
-        private static IEnumerable<Control> All(Control control)
-        {
-            return control.Controls.Cast<Control>().SelectMany(c => new[] { c }.Concat(All(c)));
         }
 
         private ImageControl Image { get { return Get<ImageControl>(form, "imageControl"); } }
@@ -413,8 +354,7 @@ namespace EasyRaster.Tests
 
             form.Close();
             form.Dispose();
-            form = Program.CreateMainForm();
-            form.Show();
+            OpenMainWindow();
             Load(new Workflow { Name = "Drei" });
             Assert.Equal("Drei", form.Workflow.Name);
             Assert.Equal(new[] { "Drei", "Zwei" }, new WorkflowXmlStore().LoadAll().Select(w => w.Name).OrderBy(n => n));
