@@ -342,15 +342,19 @@ namespace Leadtools.Codecs
         /// <summary>Reads (density null) or writes the dpi in a JPEG's JFIF header, which libgdiplus neither reads nor writes.</summary>
         static int[] JfifDensity(string fileName, int[] density)
         {
-            byte[] b = File.ReadAllBytes(fileName);
-            if (b.Length < 18 || b[2] != 0xFF || b[3] != 0xE0 || System.Text.Encoding.ASCII.GetString(b, 6, 5) != "JFIF\0") return null;
-            if (density == null)
+            var b = new byte[18];
+            using (var s = new FileStream(fileName, FileMode.Open, density == null ? FileAccess.Read : FileAccess.ReadWrite))
             {
-                double f = b[13] == 1 ? 1 : b[13] == 2 ? 2.54 : 0;
-                return f == 0 ? null : new[] { (int)Math.Round((b[14] << 8 | b[15]) * f), (int)Math.Round((b[16] << 8 | b[17]) * f) };
+                if (s.Read(b, 0, b.Length) < b.Length || b[2] != 0xFF || b[3] != 0xE0 || System.Text.Encoding.ASCII.GetString(b, 6, 5) != "JFIF\0") return null;
+                if (density == null)
+                {
+                    double f = b[13] == 1 ? 1 : b[13] == 2 ? 2.54 : 0;
+                    return f == 0 ? null : new[] { (int)Math.Round((b[14] << 8 | b[15]) * f), (int)Math.Round((b[16] << 8 | b[17]) * f) };
+                }
+                // Only the units and the two densities (bytes 13 to 17) are written over.
+                s.Position = 13;
+                s.Write(new byte[] { 1, (byte)(density[0] >> 8), (byte)density[0], (byte)(density[1] >> 8), (byte)density[1] }, 0, 5);
             }
-            b[13] = 1; b[14] = (byte)(density[0] >> 8); b[15] = (byte)density[0]; b[16] = (byte)(density[1] >> 8); b[17] = (byte)density[1];
-            File.WriteAllBytes(fileName, b);
             return density;
         }
         static int Dpi(float resolution) { return resolution > 0 ? (int)Math.Round(resolution) : 96; }
