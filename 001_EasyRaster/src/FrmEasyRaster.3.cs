@@ -278,10 +278,10 @@ namespace EasyRaster
         {
             if (e.KeyCode == Keys.Space)
             {
-                if (this.imageControl.InteractiveMode == InteractiveMode.CropFrame || this.imageControl.InteractiveMode == InteractiveMode.ClipFrame)
+                if (this.imageControl.InteractiveMode == InteractiveMode.CropFrame)
                 {
-                    // In the frame modes (the DIN frame uses ClipFrame), each Space release switches
-                    // which corner of the crop frame follows the mouse directly.
+                    // In CropFrame mode, each Space release switches which corner of the
+                    // crop frame follows the mouse directly.
                     this.imageControl.DirectCropFrameRightBottom = !this.imageControl.DirectCropFrameRightBottom;
                 }
                 e.Handled = true;
@@ -910,12 +910,12 @@ namespace EasyRaster
 
                 // PreCrop
                 case 7:
-                    result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.ClipFrame;
+                    result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.CropFrame;
                     break;
 
                 // Crop (Punkte oder Rahmen)
                 case 8:
-                    result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.ClipFrame;
+                    result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.CropFrame;
                     break;
 
                 // RemovePunchedHoles

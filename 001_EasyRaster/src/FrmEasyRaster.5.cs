@@ -31,7 +31,7 @@ namespace EasyRaster
 					if (paperFormat != null)
 					{
 						imageControl.ClipSizeMM = paperFormat;
-						imageControl.InteractiveMode = MideNo.InteractiveMode.ClipFrame;
+						imageControl.InteractiveMode = MideNo.InteractiveMode.CropFrame;
 						SetStatusLabel(FrmEasyRaster.StatusField.InteractiveMode, "Beschneiden mit Rahmen");
 
 						result = true;
@@ -62,7 +62,7 @@ namespace EasyRaster
 				if (CanEditCropImageDIN())
 				{
 					imageControl.ClipSizeDIN = dinFormat;
-					imageControl.InteractiveMode = MideNo.InteractiveMode.ClipFrame;
+					imageControl.InteractiveMode = MideNo.InteractiveMode.CropFrame;
 					SetStatusLabel(FrmEasyRaster.StatusField.InteractiveMode, "Beschneiden nach DIN");
 
 					result = true;
@@ -90,7 +90,7 @@ namespace EasyRaster
 				if (CanEditCropImageAutoDIN())
 				{
 					imageControl.ClipSizeDIN = imageControl.EstimateDinFormat();
-					imageControl.InteractiveMode = MideNo.InteractiveMode.ClipFrame;
+					imageControl.InteractiveMode = MideNo.InteractiveMode.CropFrame;
 					SetStatusLabel(FrmEasyRaster.StatusField.InteractiveMode, "Beschneiden nach DIN");
 
 					result = true;
@@ -117,7 +117,7 @@ namespace EasyRaster
 				if (CanEditCropImageAutoMM())
 				{
 					imageControl.ClipSizeMM = imageControl.EstimatePaperFormat(paperFormats.ToArray());
-					imageControl.InteractiveMode = MideNo.InteractiveMode.ClipFrame;
+					imageControl.InteractiveMode = MideNo.InteractiveMode.CropFrame;
 					SetStatusLabel(FrmEasyRaster.StatusField.InteractiveMode, "Beschneiden mit Rahmen");
 
 					result = true;

@@ -365,20 +365,30 @@ namespace EasyRaster.Tests
             Click("buttonItemCropAuto");
             Assert.Equal(new Size(100, 60), new Size(Info.Width, Info.Height));
 
-            Open(Page(2480, 3508, 300));
+            // A click crops the page to the A5 frame (1748 x 2480 px at 300 dpi) drawn with its
+            // bottom-right corner at the pointer, after Space with its top-left corner there; the
+            // viewer maps the pointer to the image to within a few pixels.
+            Open(Page(2480, 3508, 300, new Rectangle(1900, 2900, 100, 100)));
             ButtonItem a5 = Get<ButtonItem>("buttonItemCropDIN").SubItems.Cast<ButtonItem>().Single(i => i.Text == EnumHelper.DinFormatToString(DinFormat.DinA5));
             Click(a5);
             Assert.True(a5.Checked);
-            Assert.Equal(InteractiveMode.ClipFrame, Image.InteractiveMode);
+            Assert.Equal(InteractiveMode.CropFrame, Image.InteractiveMode);
             Assert.Equal("Beschneiden nach DIN", Status(1));
             Assert.True(Image.DirectCropFrameRightBottom);
+            Drag(new Point(2000, 3000), new Point(2000, 3000));
+            Bitmap b = Shown();
+            Assert.Equal(new[] { 1, 1748, 2480 }, new[] { Pages, b.Width, b.Height });
+            Assert.True(Dark(b, 1742, 2474) && Dark(b, 1653, 2385) && !Dark(b, 1643, 2375));
+
+            Open(Page(2480, 3508, 300, new Rectangle(100, 100, 50, 50)));
+            Click("buttonItemCropDIN");
+            Assert.Equal(InteractiveMode.CropFrame, Image.InteractiveMode);
             Press(Keys.Space);
             Assert.False(Image.DirectCropFrameRightBottom);
-            Drag(new Point(100, 100), new Point(101, 101));
-            Assert.Equal(DinFormat.DinA5, Image.EstimateDinFormat());
-
-            Click("buttonItemCropDIN");
-            Assert.Equal(InteractiveMode.ClipFrame, Image.InteractiveMode);
+            Drag(new Point(100, 100), new Point(100, 100));
+            b = Shown();
+            Assert.Equal(new[] { 1, 1748, 2480 }, new[] { Pages, b.Width, b.Height });
+            Assert.True(Dark(b, 5, 5) && Dark(b, 44, 44) && !Dark(b, 55, 55));
         }
 
         [Fact]

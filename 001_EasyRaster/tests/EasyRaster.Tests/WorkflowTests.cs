@@ -177,7 +177,7 @@ namespace EasyRaster.Tests
                 {
                     case InteractiveMode.CropFree: Drag(new Point(w / 10, h / 10), new Point(w * 9 / 10, h * 9 / 10)); break;
                     case InteractiveMode.Rotate: Drag(new Point(w / 10, h / 10), new Point(w * 9 / 10, h / 10 + 5)); break;
-                    case InteractiveMode.ClipFrame: Drag(new Point(w / 2, h / 2), new Point(w / 2, h / 2)); break; // a click places the frame
+                    case InteractiveMode.CropFrame: Drag(new Point(w / 2, h / 2), new Point(w / 2, h / 2)); break; // a click places the frame
                 }
                 return form.Workflow.WorkflowStatus == WorkflowStatus.Stopped;
             });
@@ -467,13 +467,16 @@ namespace EasyRaster.Tests
             Click("buttonItemWorkflowStart");
             RunToEnd();
             // A4 landscape turned upright, back by the fixed 90°, the estimate finds nothing to
-            // straighten, the picked points cut 80 %; the frame (DIN A6, from the click to the
-            // image's edge) is clipped onto a second page.
+            // straighten, the picked points cut 80 % (187 x 132); the page is cropped to the frame
+            // (DIN A6 landscape, 117 x 83) whose bottom-right corner is the click at (93, 66), so
+            // the image starts at (24, 17) and the block at (60, 43). The trial's save sets 96 dpi
+            // (the block at about (288, 205)).
             using (RasterImage saved = new RasterCodecs().Load(Path.Combine(target, "a.tif")))
+                Assert.Equal(new[] { 1, 562, 398 }, new[] { saved.PageCount, saved.Width, saved.Height });
+            using (Bitmap b = new Bitmap(Path.Combine(target, "a.tif")))
             {
-                Assert.Equal(new[] { 187, 132, 2 }, new[] { saved.Width, saved.Height, saved.PageCount });
-                saved.Page = 2;
-                Assert.Equal(new[] { 94 * 96 / 20, 66 * 96 / 20 + 1 }, new[] { saved.Width, saved.Height }); // the trial's save sets 96 dpi
+                Func<int, int, bool> dark = (x, y) => b.GetPixel(x, y).GetBrightness() < 0.5;
+                Assert.True(dark(300, 300) && dark(500, 215) && !dark(270, 300) && !dark(500, 195));
             }
             Assert.Equal(new[] { "Workflow wurde beendet" }, messages);
         }
