@@ -201,6 +201,7 @@ namespace DevComponents.DotNetBar
             TextImageRelation = TextImageRelation.ImageBeforeText;
             Padding = new Padding(1);
             TabStop = false;
+            SetStyle(ControlStyles.Selectable, false); // an item takes no focus, so the form's keys reach the form
         }
 
         internal bool HasPopup => item.ShowSubItems && item.SubItems.Any(i => i.Visible);
