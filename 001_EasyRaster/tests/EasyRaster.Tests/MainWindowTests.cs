@@ -428,6 +428,8 @@ namespace EasyRaster.Tests
             dpi.Text = "200";
             Raise(dpi.ComboBoxEx, "OnKeyUp", new KeyEventArgs(Keys.Return));
             Assert.Equal(200, Info.ResolutionX);
+            string[] line = All(Image).OfType<StatusStrip>().Single().Items.Cast<ToolStripItem>().Select(i => i.Text).ToArray();
+            Assert.Equal(new[] { "mm: 210 x 148", "DPI: 200 / 200" }, new[] { line[1], line[3] }); // the info line under the image
             dpi.Text = "250";
             Raise(dpi.ComboBoxEx, "OnLostFocus", EventArgs.Empty);
             Assert.Equal(250, Info.ResolutionX);

@@ -41,6 +41,13 @@ namespace EasyRaster.Tests
             Assert.DoesNotContain("Analyse", bars);
             Assert.Equal(Enumerable.Range(1, 12).Select(n => "F" + n), All(form).OfType<ButtonX>().Select(b => b.Text.Trim()).OrderBy(t => t.Length).ThenBy(t => t));
             Assert.Single(All(form).OfType<ImageControl>());
+
+            // The Workflow tab shows its bar's last button, Entladen, whole inside the bar.
+            ribbon.Items.OfType<RibbonTabItem>().Single(t => t.Text == "Workflow").Checked = true;
+            Application.DoEvents();
+            RibbonBar workflow = All(form).OfType<RibbonBar>().Single(b => b.Text == "Workflow");
+            Button unload = All(workflow).OfType<Button>().Single(b => b.Text == "Entladen");
+            Assert.True(workflow.ClientRectangle.Contains(workflow.RectangleToClient(unload.RectangleToScreen(unload.ClientRectangle))));
         }
 
         [Fact]

@@ -438,6 +438,31 @@ namespace EasyRaster.Tests
         }
 
         [Fact]
+        public void TheFileSelectionDialogStaysOpenAfterAFailedCheckAndClosesWithOKAfterAValidOne()
+        {
+            FileSelection files = new FileSelection();
+            FrmWorkflowConfigurator configurator = new FrmWorkflowConfigurator(NewWorkflow("Prüfung", files));
+            configurator.Show();
+            bool closingAfterFailedCheck = true;
+            answers.Enqueue(f =>
+            {
+                int closing = 0;
+                f.FormClosing += (o, a) => closing++;
+                Text(f, "textBoxTarget", dir);
+                Press(f, "buttonOK"); // no source folder: the dialog must not begin to close
+                closingAfterFailedCheck = closing > 0;
+                Text(f, "textBoxSource", dir);
+                Press(f, "buttonOK");
+            });
+            List(configurator, "lbxWorkStepsSelected").SelectedIndex = 0;
+            Press(configurator, "buttonConfig");
+            Assert.Equal(new[] { "Sie müssen ein Quell-Verzeichnis angeben" }, messages);
+            Assert.False(closingAfterFailedCheck);
+            Assert.Equal(new[] { dir, dir }, new[] { files.SourceDirectory, files.TargetDirectory });
+            configurator.Close();
+        }
+
+        [Fact]
         public void TheSpoolerTakesFilesDroppedIntoItsFolderUntilItsWaitingIsCancelled()
         {
             string spool = Path.Combine(dir, "spool"), done = Directory.CreateDirectory(Path.Combine(dir, "done")).FullName, target = Directory.CreateDirectory(Path.Combine(dir, "out")).FullName;
