@@ -817,6 +817,7 @@ namespace EasyRaster
             // buttonItemFilePrint
             // 
             this.buttonItemFilePrint.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText;
+            this.buttonItemFilePrint.Enabled = false;
             this.buttonItemFilePrint.Image = global::EasyRaster.Properties.Resources.Print;
             this.buttonItemFilePrint.ImagePosition = DevComponents.DotNetBar.eImagePosition.Top;
             this.buttonItemFilePrint.Name = "buttonItemFilePrint";

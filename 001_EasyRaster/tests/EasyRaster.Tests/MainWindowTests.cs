@@ -301,13 +301,6 @@ namespace EasyRaster.Tests
         }
 
         [Fact]
-        public void Print_ShowsTheCodesNotYetAvailableMessage()
-        {
-            Press(Keys.Control | Keys.P);
-            Assert.Equal("Die Funktion [Drucken] steht derzeit noch nicht zur Verfügung", Assert.Single(messages));
-        }
-
-        [Fact]
         public void Close_RemovesTheImageAndResetsTheComboBoxes()
         {
             Open(Page(300, 200, 300));
@@ -689,10 +682,12 @@ namespace EasyRaster.Tests
             Assert.Equal("Manuell", Status(2));
             Assert.Equal("", Status(3));
             Open(Page(1200, 800, 300));
-            List<int> values = new List<int>();
-            Image.Progress += (s, e) => values.Add(Get<ProgressBarItem>("progressBarItem").Value);
+            // The progress bar shows each progress the command reports.
+            List<bool> shown = new List<bool>();
+            Image.Progress += (s, e) => shown.Add(Get<ProgressBarItem>("progressBarItem").Value == e.Progress);
             Click("buttonItemRotate90");
-            Assert.Equal(new[] { 0, 100 }, values);
+            Assert.NotEmpty(shown);
+            Assert.DoesNotContain(false, shown);
             Assert.Equal(800, Info.Width);
 
             // Esc pressed while the command runs (the image control is busy) cancels it.

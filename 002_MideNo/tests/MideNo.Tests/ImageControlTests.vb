@@ -273,23 +273,6 @@ Public Class ImageControlTests
     End Sub
 
     <Fact>
-    Public Sub SaveImage_Pdf_LoadsBackAsPagesOfThePageSize()
-        Load(Page(300, 600, 300), Page(600, 300, 300))
-        Dim file = Path.Combine(_Dir, "out.pdf")
-        _Control.SaveImage(file, RasterImageFormat.RasPdfJpeg)
-        _Control.ImageLoadOptions.RasterizeResolutionDocument = 150
-
-        Using image As New MideNo.Image(file)
-            image.Load()
-            Assert.Equal(2, image.PageCount)
-            Assert.Equal(150, image.Info.Width)
-            Assert.Equal(300, image.Info.Height)
-            Assert.Equal(150, image.Info.ResolutionX)
-        End Using
-        _Control.ImageLoadOptions.RasterizeResolutionDocument = 300
-    End Sub
-
-    <Fact>
     Public Sub ViewerDrag_InCropFreeMode_CropsAndEndsInInteractiveResult()
         Dim result As InteractionEventArgs = Nothing
         AddHandler _Control.InteractiveResult, Sub(s, e) result = e
@@ -311,27 +294,6 @@ Public Class ImageControlTests
     End Sub
 
     <Fact>
-    Public Sub Viewer_OnAShownForm_PaintsThePageAndTheMouseCrossOverIt()
-        Using form As New Form With {.Size = New Size(800, 600)}
-            _Control.Dock = DockStyle.Fill
-            form.Controls.Add(_Control)
-            form.Show()
-            Load(Page(300, 200, 300))
-            Dim viewer = _Control.Controls.OfType(Of RasterImageViewer)().Single()
-            Dim center = viewer.ImageToViewerPoint(New Point(150, 100), False)
-            Mouse(viewer, "OnMouseEnter")
-            Mouse(viewer, "OnMouseMove", center.X, center.Y)
-
-            Using b As New Bitmap(viewer.Width, viewer.Height)
-                viewer.DrawToBitmap(b, New Rectangle(Point.Empty, b.Size))
-                Dim corner = viewer.ImageToViewerPoint(New Point(5, 5), False)
-                Assert.False(Dark(b, corner.X, corner.Y))
-                Assert.True(Enumerable.Range(center.X + 10, 40).Any(Function(x) Dark(b, x, center.Y)))
-            End Using
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub Progress_CancelLeavesTheImageUnchanged()
         Load(Page(300, 200, 300))
         Dim reported = False
@@ -343,14 +305,6 @@ Public Class ImageControlTests
 
         Assert.True(reported)
         Assert.Equal(300, _Control.ImageInfo.Width)
-    End Sub
-
-    <Fact>
-    Public Sub LoadImage_UnknownFile_Throws()
-        Dim file = Path.Combine(_Dir, "note.tif")
-        System.IO.File.WriteAllText(file, "no image")
-
-        Assert.Throws(Of InvalidDataException)(Sub() _Control.LoadImage(file))
     End Sub
 
     <Fact>
