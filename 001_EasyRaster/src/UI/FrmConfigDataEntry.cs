@@ -136,6 +136,10 @@ namespace EasyRaster.UI
         private bool ValidateDataOnGUI()
 
         {
+            if (!superValidator1.Validate())
+            {
+                return false;
+            }
             if (DataEntry.CheckForUniqueFieldNo(workStepBuffer.DataFields, true) == false)
 
             {
