@@ -130,8 +130,8 @@ namespace EasyRaster.UI
 
         private void FillPaperFormatControls(PaperFormat paperFormat)
         {
-            this.doubleInputWidth.Text = ((int)paperFormat.Width).ToString(); 
-            this.doubleInputHeight.Text = ((int)paperFormat.Height).ToString();
+            this.doubleInputWidth.Value = paperFormat.Width;
+            this.doubleInputHeight.Value = paperFormat.Height;
         }
 
         private void EnablePaperFormatControls(bool enable)
