@@ -440,6 +440,10 @@ namespace EasyRaster.WF {
                                     MoveImageFile(easyRaster, sourcePath, moveToPath);
                                 }
                             }
+                            else
+                            {
+                                skipped = false;
+                            }
                             CloseImage(easyRaster);
                         }
                     }
@@ -691,7 +695,10 @@ namespace EasyRaster.WF {
 
         private bool WaitForNewImageFiles()
         {
-            frmSpooler = new FrmSpooler();
+            FrmSpooler form = new FrmSpooler();
+            // The handle is created before the field is set, so the watcher thread always marshals.
+            IntPtr handle = form.Handle;
+            frmSpooler = form;
             DialogResult dialogResult = frmSpooler.ShowDialog();
             if (dialogResult == DialogResult.Cancel)
             {
