@@ -23,8 +23,8 @@ namespace EasyRaster.WF
         private static FileStream OpenFile(string path, FileAccess fileAccess)
         {
             // Blocks until the file can be opened. An IOException such as a sharing violation
-            // makes it wait for a change event on that file and try again. Other exceptions
-            // propagate. There is no timeout.
+            // makes it wait for a change event on that file, at most one second, and try again.
+            // Other exceptions propagate. It retries until the file opens.
             FileStream result = null;
             using (AutoResetEvent fileAvailableEvent = new AutoResetEvent(false))
             {
@@ -69,8 +69,8 @@ namespace EasyRaster.WF
                             });
 
                             // Blocks the calling thread until a Changed event for this file
-                            // arrives.
-                            fileAvailableEvent.WaitOne();
+                            // arrives or one second passes, then tries to open it again.
+                            fileAvailableEvent.WaitOne(1000);
                         }
                         continue;
                     }
