@@ -134,6 +134,7 @@ namespace EasyRaster.WF
             result.Add(WorkSteps.CreateWorkStep(TypeIdDataEntry));
             result.Add(WorkSteps.CreateWorkStep(TypeIdPrint));
             result.Add(WorkSteps.CreateWorkStep(TypeIdConfirm));
+            result.Add(WorkSteps.CreateWorkStep(TypeIdRecognize));
         }
 
         /// <summary>
