@@ -279,6 +279,23 @@ namespace EasyRaster.Tests
         }
 
         [Fact]
+        public void InSingleModeTheImageAfterASkippedOneIsSaved()
+        {
+            FileSelection files = Files("a.tif", "b.tif");
+            files.ImageFileSelectMode = ImageFileSelectMode.Single;
+            Load(NewWorkflow("Einzeln", files, new PreCrop()));
+            AnswerFileDialog(toOpen[0]);
+            Click("buttonItemWorkflowStart");
+            Until(() => Image.InteractiveMode == InteractiveMode.CropFree);
+            Click("buttonItemWorkflowSkip"); // a is not saved, and the run ends
+            Until(() => form.Workflow.WorkflowStatus == WorkflowStatus.Stopped);
+            AnswerFileDialog(toOpen[1]);
+            Click("buttonItemWorkflowStart");
+            RunToEnd();
+            Assert.Equal(new[] { "b.tif" }, Directory.GetFiles(Path.Combine(dir, "out")).Select(Path.GetFileName));
+        }
+
+        [Fact]
         public void AFailingStepStopsTheWorkflowAndShowsLastErrorAndThePlaceholdersFail()
         {
             Load(NewWorkflow("Druck", Files("a.tif"), new Print()));
@@ -363,6 +380,18 @@ namespace EasyRaster.Tests
         private static void Check(Form f, string box, bool value = true) { Get<CheckBox>(f, box).Checked = value; }
 
         private static void Text(Form f, string box, string text) { Get<Control>(f, box).Text = text; }
+
+        [Fact]
+        public void AWorkflowIsSavedOnceAReaderHasClosedItsFile()
+        {
+            Workflow wf = NewWorkflow("Gelesen", new FileSelection());
+            new WorkflowXmlStore().Save(wf);
+            FileStream reader = File.Open(Path.Combine(DataStorage.DataDirectory, "WF_" + wf.Id + ".wfxml"), FileMode.Open, FileAccess.Read, FileShare.Read);
+            wf.Name = "Geändert";
+            using (new System.Threading.Timer(o => reader.Dispose(), null, 300, System.Threading.Timeout.Infinite))
+                Assert.True(System.Threading.Tasks.Task.Run(() => new WorkflowXmlStore().Save(wf)).Wait(10000));
+            Assert.Equal("Geändert", new WorkflowXmlStore().LoadAll().Single().Name);
+        }
 
         [Fact]
         public void EachStepDialogSetsItsStepAndTheSettingsAreSavedAndLoadedBack()
