@@ -877,59 +877,53 @@ namespace EasyRaster
 
             switch (workStep.TypeId)
             {
-                // LoadImage
-                case 1:
+                case WorkSteps.TypeIdFileSelection:
                     result = interactiveMode == InteractiveMode.None;
                     break;
 
-                // Crop
-                case 2:
+                case WorkSteps.TypeIdRasterize:
                     result = interactiveMode == InteractiveMode.None;
                     break;
 
-                // ColorConversion
-                case 3:
+                case WorkSteps.TypeIdRotate:
 
                     result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // Deskew (zwei Punkte)
-                case 4:
+                case WorkSteps.TypeIdDeskew:
                     result = interactiveMode == InteractiveMode.Rotate;
                     break;
 
                 // Despeckle
-                case 5:
+                case WorkSteps.TypeIdDespeckle:
                     result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // Flip
-                case 6:
+                case WorkSteps.TypeIdFlip:
                     result = interactiveMode == InteractiveMode.None;
                     break;
 
                 // PreCrop
-                case 7:
+                case WorkSteps.TypeIdPreCrop:
                     result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.CropFrame;
                     break;
 
                 // Crop (Punkte oder Rahmen)
-                case 8:
+                case WorkSteps.TypeIdCrop:
                     result = interactiveMode == InteractiveMode.CropFree || interactiveMode == InteractiveMode.CropFrame;
                     break;
 
-                // RemovePunchedHoles
-                case 9:
+                case WorkSteps.TypeIdDataEntry:
                     result = interactiveMode == InteractiveMode.None;
                     break;
 
-                // SaveFile
-                case 10:
+                case WorkSteps.TypeIdPrint:
                     result = interactiveMode == InteractiveMode.None;
                     break;
 
-                // DataEntry
-                case 11:
+                case WorkSteps.TypeIdConfirm:
                     result = interactiveMode == InteractiveMode.None;
                     break;
 

@@ -1136,37 +1136,37 @@ namespace EasyRaster
 
 			switch (workStep.TypeId)
 			{
-				case 1:
+				case WorkSteps.TypeIdFileSelection:
 					result = "\uF07C";
 					break;
-				case 2:
+				case WorkSteps.TypeIdRasterize:
 					result = "\uF0CE";
 					break;
-				case 3:
+				case WorkSteps.TypeIdRotate:
 					result = "\uF01E";
 					break;
-				case 4:
+				case WorkSteps.TypeIdDeskew:
 					result = "\uF045";
 					break;
-				case 5:
+				case WorkSteps.TypeIdDespeckle:
 					result = "\uF00A";
 					break;
-				case 6:
+				case WorkSteps.TypeIdFlip:
 					result = "\uF07E";
 					break;
-				case 7:
+				case WorkSteps.TypeIdPreCrop:
 					result = "\uF0C4";
 					break;
-				case 8:
+				case WorkSteps.TypeIdCrop:
 					result = "\uF0C4";
 					break;
-				case 9:
+				case WorkSteps.TypeIdDataEntry:
 					result = "\uF022";
 					break;
-				case 10:
+				case WorkSteps.TypeIdPrint:
 					result = "\uF02F";
 					break;
-				case 11:
+				case WorkSteps.TypeIdConfirm:
 					result = "\uF00C";
 					break;
 				default:

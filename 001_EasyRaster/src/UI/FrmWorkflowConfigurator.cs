@@ -118,7 +118,7 @@ namespace EasyRaster.UI
                 EasyRaster.WF.WorkSteps.CreateWorkStepsAvailable(workStepsAvailable);
 
                 // Der Dateiauswahlschritt wird als erstes jedem Workflow zugeordnet
-                EasyRaster.WF.IWorkStep workStepFile = EasyRaster.WF.WorkSteps.FindFirstWorkStepOfType(workStepsAvailable, 1);
+                EasyRaster.WF.IWorkStep workStepFile = EasyRaster.WF.WorkSteps.FindFirstWorkStepOfType(workStepsAvailable, WorkSteps.TypeIdFileSelection);
                 workStepFile.WorkflowId = this.workflow.Id;
                 workStepFile.Position = 1;
                 this.workflow.Add(workStepFile);
@@ -179,7 +179,7 @@ namespace EasyRaster.UI
             {
                 EasyRaster.WF.IWorkStep ws = workStep as EasyRaster.WF.IWorkStep;
                 // The file-selection step can never be removed, which keeps it at index 0.
-                if (ws.TypeId != 1) // Dateiauswahl
+                if (ws.TypeId != WorkSteps.TypeIdFileSelection)
                 {
                     this.lbxWorkStepsAvailable.Items.Add(workStep);
                     this.lbxWorkStepsSelected.Items.Remove(workStep);
@@ -242,7 +242,7 @@ namespace EasyRaster.UI
                 // does nothing.
                 switch (workStep.TypeId)
                 {
-                    case 1: // Dateiauswahl
+                    case WorkSteps.TypeIdFileSelection: // Dateiauswahl
                         using (FrmConfigFileSelection f = new FrmConfigFileSelection(workStep as EasyRaster.WF.FileSelection))
                         {
                             f.Text = workStep.StepName;
@@ -250,7 +250,7 @@ namespace EasyRaster.UI
                         }
                         break;
 
-                    case 2: // Rasterisieren
+                    case WorkSteps.TypeIdRasterize: // Rasterisieren
                         using (FrmConfigRasterize f = new FrmConfigRasterize(workStep as EasyRaster.WF.Rasterize))
                         {
                             f.Text = workStep.StepName;
@@ -258,7 +258,7 @@ namespace EasyRaster.UI
                         }
                         break;
 
-                    case 3: // Drehen
+                    case WorkSteps.TypeIdRotate: // Drehen
                         using (FrmConfigRotate f = new FrmConfigRotate(workStep as EasyRaster.WF.Rotate))
                         {
                             f.Text = workStep.StepName;
@@ -266,7 +266,7 @@ namespace EasyRaster.UI
                         }
                         break;
 
-                    case 4: // Geradeziehen
+                    case WorkSteps.TypeIdDeskew: // Geradeziehen
                         using (FrmConfigDeskew f = new FrmConfigDeskew(workStep as EasyRaster.WF.Deskew))
                         {
                             f.Text = workStep.StepName;
@@ -274,7 +274,7 @@ namespace EasyRaster.UI
                         }
                         break;
 
-                    case 5: // Schmutzpunkte entfernen
+                    case WorkSteps.TypeIdDespeckle: // Schmutzpunkte entfernen
                         using (FrmConfigDespeckle f = new FrmConfigDespeckle(workStep as EasyRaster.WF.Despeckle))
                         {
                             f.Text = workStep.StepName;
@@ -282,11 +282,11 @@ namespace EasyRaster.UI
                         }
                         break;
 
-                    case 6: // Spiegeln
+                    case WorkSteps.TypeIdFlip: // Spiegeln
                         MessageBoxes.ShowInformation(this, "Der Arbeitsschritt [" + workStep.StepName + "] kann nicht konfiguriert werden", this.Text);
                         break;
 
-                    case 7: // Vorbeschnitt
+                    case WorkSteps.TypeIdPreCrop: // Vorbeschnitt
                         using (FrmConfigPreCrop f = new FrmConfigPreCrop(workStep as EasyRaster.WF.PreCrop))
                         {
                             f.Text = workStep.StepName;
@@ -294,7 +294,7 @@ namespace EasyRaster.UI
                         }
                         break;
          
-                    case 8: // Beschnitt
+                    case WorkSteps.TypeIdCrop: // Beschnitt
                         using (FrmConfigCrop f = new FrmConfigCrop(workStep as EasyRaster.WF.Crop))
                         {
                             f.Text = workStep.StepName;
@@ -302,7 +302,7 @@ namespace EasyRaster.UI
                         }
                         break;
 
-                    case 9: // Datenerfassung
+                    case WorkSteps.TypeIdDataEntry: // Datenerfassung
                         using (FrmConfigDataEntry f = new FrmConfigDataEntry(workStep as EasyRaster.WF.DataEntry))
                         {
                             f.Text = workStep.StepName;
@@ -310,11 +310,11 @@ namespace EasyRaster.UI
                         }
                         break;
 
-                    case 10: // Druckaufträge bearbeiten
+                    case WorkSteps.TypeIdPrint: // Druckaufträge bearbeiten
                         MessageBoxes.ShowInformation(this, "Der Arbeitsschritt [" + workStep.StepName + "] kann nicht konfiguriert werden", this.Text);
                         break;
 
-                    case 11: // Bestätigen manuell
+                    case WorkSteps.TypeIdConfirm: // Bestätigen manuell
                         using (FrmConfigConfirm f = new FrmConfigConfirm(workStep as EasyRaster.WF.Confirm))
                         {
                             f.Text = workStep.StepName;

@@ -23,7 +23,7 @@ namespace EasyRaster.WF
         public int TypeId
         {
             // Fixed type identifier for this step kind; it is the same for every instance.
-            get { return 11; }
+            get { return WorkSteps.TypeIdConfirm; }
         }
 
         public string StepName

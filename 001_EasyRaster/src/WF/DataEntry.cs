@@ -30,7 +30,7 @@ namespace EasyRaster.WF {
     private int position;
 
     public int TypeId {
-      get { return 9; }
+      get { return WorkSteps.TypeIdDataEntry; }
     }
 
     public string StepName {

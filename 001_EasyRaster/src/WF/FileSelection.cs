@@ -14,7 +14,7 @@ namespace EasyRaster.WF {
 
         public int TypeId {
             get {
-                return 1;
+                return WorkSteps.TypeIdFileSelection;
             }
         }
 

@@ -38,7 +38,7 @@ namespace EasyRaster.WF
 		/// </summary>
 		public int TypeId 
 		{ 
-			get { return 10; }
+			get { return WorkSteps.TypeIdPrint; }
 		}
 		
 		

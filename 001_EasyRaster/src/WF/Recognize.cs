@@ -44,7 +44,7 @@ namespace EasyRaster.WF
 		{ 
 			// This fixed type code identifies the step kind and is never stored in a field, so
 			// changing it changes how every saved step of this class is recognised.
-			get { return 12; }
+			get { return WorkSteps.TypeIdRecognize; }
 		}
 		
 		private string stepName = "OCR-Lesen";

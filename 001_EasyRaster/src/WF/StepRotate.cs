@@ -45,7 +45,7 @@ namespace EasyRaster.WF
 		/// </summary>
 		public int TypeId 
 		{ 
-			get { return 3; }
+			get { return WorkSteps.TypeIdRotate; }
 		}
 		
 		

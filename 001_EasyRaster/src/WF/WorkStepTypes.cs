@@ -12,7 +12,7 @@ namespace EasyRaster.WF
         /// <summary>
         /// Die eingebauten Arbeitsschritt-Typen
         /// </summary>
-        internal const int TypeIdFileSelection = 1; // explizit nur zum Erzeugen im Designer, sonst nicht gebraucht
+        internal const int TypeIdFileSelection = 1;
         /// <summary>
         /// Ids must be distinct, because CreateWorkStep switches on them and duplicate case labels
         /// do not compile. Each step class returns its constant from TypeId.
