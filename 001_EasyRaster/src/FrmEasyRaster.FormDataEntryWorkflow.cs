@@ -372,7 +372,7 @@ namespace EasyRaster
                     // A result of 0 stops the workflow, showing a message only when one was
                     // supplied. A result of 1 moves to the next step. Any other value closes the
                     // dialog and leaves the workflow state unchanged.
-                    if (dataEntryResult == 0)
+                    if (dataEntryResult == DataEntry.DataEntryResult.Cancel)
                     {   // Error
                         if (!String.IsNullOrWhiteSpace(errorMessage))
                         {
@@ -380,7 +380,7 @@ namespace EasyRaster
                         }
                         this.WorkflowStop();
                     }
-                    if (dataEntryResult == 1)
+                    if (dataEntryResult == DataEntry.DataEntryResult.Ok)
                     {   // OK
                         this.WorkflowStartNext();
                     }

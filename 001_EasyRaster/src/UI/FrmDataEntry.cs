@@ -65,7 +65,7 @@ namespace EasyRaster.UI {
                 // sees the entered values.
                 this.TransferDataFromBuffer();
                 this.DialogResult = DialogResult.OK;
-                dataEntry.EndDataEntry(DataEntry.MoveDirectionResult.Ok);
+                dataEntry.EndDataEntry(DataEntry.DataEntryResult.Ok);
             }
             else {
                 // The designer gives buttonOK DialogResult.OK, so resetting to None here is what
@@ -76,7 +76,7 @@ namespace EasyRaster.UI {
 
         private void buttonCancel_Click(object sender, EventArgs e) {
             this.DialogResult = DialogResult.Cancel;
-            dataEntry.EndDataEntry(DataEntry.MoveDirectionResult.Cancel);
+            dataEntry.EndDataEntry(DataEntry.DataEntryResult.Cancel);
         }
 
         /// <summary>

@@ -17,7 +17,7 @@ namespace EasyRaster.WF {
     /// <summary>
     /// Ergebnis der Datenerfassung für EndDataEntry: 1 = bestätigt, 0 = abgebrochen.
     /// </summary>
-    public static class MoveDirectionResult {
+    public static class DataEntryResult {
       public const int Ok = 1;
       public const int Cancel = 0;
     }
@@ -289,11 +289,11 @@ namespace EasyRaster.WF {
     /// </summary>
     public void EndDataEntry(int dataEntryResult) {
       string errorMessage = null;
-      if (1 == dataEntryResult) {
+      if (DataEntryResult.Ok == dataEntryResult) {
         try {
-          dataEntryResult = ProcessData() ? 1 : 0;
+          dataEntryResult = ProcessData() ? DataEntryResult.Ok : DataEntryResult.Cancel;
         } catch (Exception exc) {
-          dataEntryResult = 0;
+          dataEntryResult = DataEntryResult.Cancel;
           errorMessage = exc.Message;
         }
       }
