@@ -171,17 +171,15 @@ namespace EasyRaster.UI {
 
 		}
 
-		private bool ValidataDataOnGUI() {
+		private bool ValidateDataOnGUI() {
 			// Forces strict mode again so that OK always checks the full rules.
 			this.superValidator1.ValidationType = DevComponents.DotNetBar.Validator.eValidationType.ValidatingEventOnContainer;
-			bool valid = this.superValidator1.Validate();
-			return valid;
+			return this.superValidator1.Validate();
 		}
 
 
 		private void buttonOK_Click(object sender, EventArgs e) {
-			bool valid = ValidataDataOnGUI();
-			if (valid) {
+			if (ValidateDataOnGUI()) {
 			// The step is changed only after validation passes; Cancel leaves it untouched.
 			TransferDataFromGUI();
 			} else {

@@ -17,7 +17,7 @@ namespace EasyRaster.UI
 
         private bool allowCopyPaste = false;
 
-        public bool AlloCopyPaste
+        public bool AllowCopyPaste
         {
             get { return allowCopyPaste; }
             set { allowCopyPaste = value; }
@@ -118,10 +118,8 @@ namespace EasyRaster.UI
 
         private void OnKeyPress(object sender, KeyPressEventArgs e)
         {
-            // The names are swapped: neg holds the decimal separator and dec the negative sign,
-            // and the checks below use them that way.
-            String neg = numberFormatInfo.NumberDecimalSeparator;
-            String dec = numberFormatInfo.NegativeSign;
+            String decimalSeparator = numberFormatInfo.NumberDecimalSeparator;
+            String negativeSign = numberFormatInfo.NegativeSign;
 
             String s = e.KeyChar.ToString();
 
@@ -134,7 +132,7 @@ namespace EasyRaster.UI
 
             // Negative sign is accepted only at caret position 0, and for integer input as well as
             // decimal.
-            if (s.Equals(dec))
+            if (s.Equals(negativeSign))
             {
                 if (control is TextBox)
                 {
@@ -154,11 +152,11 @@ namespace EasyRaster.UI
             }
 
             // Only one decimal separator is allowed, and none for integer input.
-            if (s.Equals(neg))
+            if (s.Equals(decimalSeparator))
             {
                 // . or , are OK
                 if (isDecimal)
-                    e.Handled = control.Text.Contains(neg);
+                    e.Handled = control.Text.Contains(decimalSeparator);
                 else
                     e.Handled = true;
 

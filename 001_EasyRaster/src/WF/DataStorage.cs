@@ -66,7 +66,7 @@ namespace EasyRaster.WF
 		/// <summary>
         /// Gets the OCR runtime directory.
         /// </summary>
-		internal static string OcrAdvatageRuntimeDirectory
+		internal static string OcrAdvantageRuntimeDirectory
 		{
 			get
 			{

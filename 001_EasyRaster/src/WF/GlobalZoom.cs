@@ -152,12 +152,12 @@ namespace EasyRaster.WF {
 			int iy1 = (int)(100.0 * y1);
 			// Width and height are taken from the already truncated corners, so X + Width always
 			// equals the truncated x2.
-			int ix2 = (int)(100.0 * x2) - (int)(100.0 * x1);
-			int iy2 = (int)(100.0 * y2) - (int)(100.0 * y1);
+			int width = (int)(100.0 * x2) - (int)(100.0 * x1);
+			int height = (int)(100.0 * y2) - (int)(100.0 * y1);
 			zoom.X = ix1;
 			zoom.Y = iy1;
-			zoom.Width = ix2;
-			zoom.Height = iy2;
+			zoom.Width = width;
+			zoom.Height = height;
 		}
 
 		#region Zoomobjekte
