@@ -285,7 +285,6 @@ namespace EasyRaster
         /// </summary>
         public bool PerformManualConfirmation(int waitingPeriod)
         {
-            bool result = true;
             // A waitingPeriod of zero or less uses the parameterless dialog.
             using (UI.FrmConfirm frmConfirm = waitingPeriod > 0 ? new UI.FrmConfirm(waitingPeriod) : new UI.FrmConfirm())
             {
@@ -302,7 +301,7 @@ namespace EasyRaster
                     manualConfirmResult = 2;
                 }
             }
-            return result;
+            return true;
         }
 
         #endregion WORKFLOW
@@ -834,8 +833,7 @@ namespace EasyRaster
 
         public bool FileRequestOverwrite(string path)
         {
-            bool result = (DialogResult.Yes == UI.MessageBoxes.ShowQuestion(this, "Die Datei <" + path + "> existiert bereits.\nSoll sie überschrieben werden", Text));
-            return result;
+            return DialogResult.Yes == UI.MessageBoxes.ShowQuestion(this, "Die Datei <" + path + "> existiert bereits.\nSoll sie überschrieben werden", Text);
         }
 
         /// <summary>

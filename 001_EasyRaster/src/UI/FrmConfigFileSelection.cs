@@ -361,32 +361,28 @@ namespace EasyRaster.UI {
             // each use. Its SelectedPath carries over, so the next browse opens at the last pick.
             this.folderBrowserDialog1.Description = "Wählen Sie das Quell-Verzeichnis aus.";
             if (this.folderBrowserDialog1.ShowDialog() == DialogResult.OK) {
-                string selectedPath = this.folderBrowserDialog1.SelectedPath;
-                this.textBoxSource.Text = selectedPath;
+                this.textBoxSource.Text = this.folderBrowserDialog1.SelectedPath;
             }
         }
 
         private void buttonTarget_Click(object sender, EventArgs e) {
             this.folderBrowserDialog1.Description = "Wählen Sie das Ziel-Verzeichnis aus.";
             if (this.folderBrowserDialog1.ShowDialog() == DialogResult.OK) {
-                string selectedPath = this.folderBrowserDialog1.SelectedPath;
-                this.textBoxTarget.Text = selectedPath;
+                this.textBoxTarget.Text = this.folderBrowserDialog1.SelectedPath;
             }
         }
 
         private void buttonTarget2_Click(object sender, EventArgs e) {
             this.folderBrowserDialog1.Description = "Wählen Sie ein zusätzliches Ziel-Verzeichnis aus.";
             if (this.folderBrowserDialog1.ShowDialog() == DialogResult.OK) {
-                string selectedPath = this.folderBrowserDialog1.SelectedPath;
-                this.textBoxTarget2.Text = selectedPath;
+                this.textBoxTarget2.Text = this.folderBrowserDialog1.SelectedPath;
             }
         }
 
         private void buttonMoveTo_Click(object sender, EventArgs e) {
             this.folderBrowserDialog1.Description = "Wählen Sie ein Verzeichnis zum Verschieben aus.";
             if (this.folderBrowserDialog1.ShowDialog() == DialogResult.OK) {
-                string selectedPath = this.folderBrowserDialog1.SelectedPath;
-                this.textBoxMoveTo.Text = selectedPath;
+                this.textBoxMoveTo.Text = this.folderBrowserDialog1.SelectedPath;
             }
         }
 

@@ -15,9 +15,8 @@ namespace EasyRaster.UI
 		public FrmConfigGlobalZoom()
 		{
 			InitializeComponent();
-			var icon32 = Resources.easyRasterIcon32x32;
 			// Set after InitializeComponent, so it replaces the designer icon.
-			this.Icon = icon32;
+			this.Icon = Resources.easyRasterIcon32x32;
 		}
 
 		private void ExecuteZoomConfigurator()

@@ -144,8 +144,7 @@ namespace EasyRaster.UI
 
         private static bool IsReadOnly(PaperFormat paperFormat)
         {
-            bool isReadOnly = PaperFormat.IsDin(paperFormat);
-            return isReadOnly;
+            return PaperFormat.IsDin(paperFormat);
         }
 
         private bool CheckIsValidPaperFormatName(string name, bool ignoreCase)

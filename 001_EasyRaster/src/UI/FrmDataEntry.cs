@@ -404,8 +404,7 @@ namespace EasyRaster.UI {
         /// Indexes 0 to 2 map to SetValidator1 to 3; any other index attaches nothing.
         /// </summary>
         private void SetValidator(TextBoxX textBox, ValidatorBase validator, int validatorIndex) {
-            var i = validatorIndex;
-            switch (i) {
+            switch (validatorIndex) {
                 case 0:
                     this.superValidator1.SetValidator1(textBox, validator);
                     break;

@@ -72,8 +72,7 @@ namespace EasyRaster.WF
 			{
 				// The runtime folder is always under CommonApplicationData and does not follow
 				// useDataDirectoryUser.
-				string runtimeDirectory = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData, Environment.SpecialFolderOption.Create), @"Obvelia GmbH\easyRaster\OcrAdvantageRuntime");
-				return runtimeDirectory;
+				return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData, Environment.SpecialFolderOption.Create), @"Obvelia GmbH\easyRaster\OcrAdvantageRuntime");
 			}
 		}
 
@@ -86,8 +85,7 @@ namespace EasyRaster.WF
             {
                 // SpecialFolderOption.Create creates the CommonApplicationData root if missing,
                 // not the subfolders appended here.
-                string dataDirectory = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData, Environment.SpecialFolderOption.Create), @"Obvelia GmbH\easyRaster\Data");
-                return dataDirectory;
+                return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData, Environment.SpecialFolderOption.Create), @"Obvelia GmbH\easyRaster\Data");
             }
         }
 
@@ -100,8 +98,7 @@ namespace EasyRaster.WF
             {
                 // The per-user alternative is an "easyRaster" folder under the Personal special
                 // folder.
-                string dataDirectory = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal, Environment.SpecialFolderOption.Create), "easyRaster");
-                return dataDirectory;
+                return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal, Environment.SpecialFolderOption.Create), "easyRaster");
             }
         }
 
