@@ -344,8 +344,8 @@ namespace EasyRaster
         {
             get
             {
-                // Starts null. The shown code never assigns the field, so callers must handle
-                // null.
+                // Null until SetWorkflow loads a workflow and again after it is closed, so callers
+                // must handle null.
                 return this.workflow;
             }
         }

@@ -222,15 +222,15 @@ namespace EasyRaster.UI
         private void InitValidators()
 
         {
-            rangeValidatorMinLength.MinimumValue = 1.ToString();
-            rangeValidatorMinLength.MaximumValue = 32767.ToString();
-            rangeValidatorMinLength.ErrorMessage = "Die Mindestlänge darf nur Werte von " + 1 + " bis " + 32767 + " annehmen!";
-            rangeValidatorMaxLength.MinimumValue = 1.ToString();
-            rangeValidatorMaxLength.MaximumValue = 32767.ToString();
-            rangeValidatorMaxLength.ErrorMessage = "Die Maximallänge darf nur Werte von " + 1 + " bis " + 32767 + " annehmen!";
-            rangeValidatorFieldNo.MinimumValue = 0.ToString();
-            rangeValidatorFieldNo.MaximumValue = 32767.ToString();
-            rangeValidatorFieldNo.ErrorMessage = "Die Feldnummer darf nur Werte von " + 0 + " bis " + 32767 + " annehmen!";
+            rangeValidatorMinLength.MinimumValue = DataField.MinFieldLength.ToString();
+            rangeValidatorMinLength.MaximumValue = DataField.MaxFieldLength.ToString();
+            rangeValidatorMinLength.ErrorMessage = "Die Mindestlänge darf nur Werte von " + DataField.MinFieldLength + " bis " + DataField.MaxFieldLength + " annehmen!";
+            rangeValidatorMaxLength.MinimumValue = DataField.MinFieldLength.ToString();
+            rangeValidatorMaxLength.MaximumValue = DataField.MaxFieldLength.ToString();
+            rangeValidatorMaxLength.ErrorMessage = "Die Maximallänge darf nur Werte von " + DataField.MinFieldLength + " bis " + DataField.MaxFieldLength + " annehmen!";
+            rangeValidatorFieldNo.MinimumValue = DataField.MinFieldNo.ToString();
+            rangeValidatorFieldNo.MaximumValue = DataField.MaxFieldNo.ToString();
+            rangeValidatorFieldNo.ErrorMessage = "Die Feldnummer darf nur Werte von " + DataField.MinFieldNo + " bis " + DataField.MaxFieldNo + " annehmen!";
             superValidator1.ValidationType = eValidationType.Manual;
         }
 
