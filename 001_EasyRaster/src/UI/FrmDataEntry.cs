@@ -288,7 +288,7 @@ namespace EasyRaster.UI {
             var containerControlWidth = groupPanelDataFields.Size.Width;
             var buttonBrowseWidth = 23;
             var useLargerFont = true;
-            var marginLeft = 5;
+            var marginTop = 5;
             var marginX1 = 20;
             var marginX2 = 26;
             var labelLocX = 0;
@@ -321,7 +321,7 @@ namespace EasyRaster.UI {
                 labelX.Size = new Size(labelWidth, labelHeight);
                 labelX.Location = new Point(
                     labelLocX,
-                    nextLabelLocY + marginLeft);
+                    nextLabelLocY + marginTop);
                 labelX.Anchor = AnchorStyles.Top | AnchorStyles.Left;
                 if (useLargerFont) {
                     labelX.Font = new Font(labelX.Font.Name, 10);
@@ -335,7 +335,7 @@ namespace EasyRaster.UI {
                 textBox.Size = new Size(textWidth, textHeight);
                 textBox.Location = new Point(
                     textLocX,
-                    nextTextLocY + marginLeft);
+                    nextTextLocY + marginTop);
                 textBox.Anchor = AnchorStyles.Top | AnchorStyles.Left | AnchorStyles.Right;
                 if (useLargerFont) {
                     textBox.Font = new Font(textBox.Font.Name, 10);
