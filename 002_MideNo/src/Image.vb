@@ -59,7 +59,7 @@ Public Class Image
     _Image = Nothing
     _Status = ImageStatus.Undefined
     _Disposed = False
-    _PrevCompression = 0
+    _PrevCompression = RasterCompression.None
 
     _Info.Path = path
     _Info.IsLoaded = False

@@ -456,7 +456,7 @@ Public NotInheritable Class ImageFiles
 
     ''' <summary>
     ''' Searches by the ImageFormat enum, not by RasterImageFormat. An unknown value returns
-    ''' CType(0, RasterImageFormat) instead of raising an ArgumentException, unlike the other
+    ''' RasterImageFormat.Unknown instead of raising an ArgumentException, unlike the other
     ''' lookups.
     ''' </summary>
     Public Shared Function GetRasterImageFormat(ByVal imageFormat As ImageFormat) As RasterImageFormat
@@ -469,7 +469,7 @@ Public NotInheritable Class ImageFiles
             End If
         Next
 
-        Return CType(0, RasterImageFormat)
+        Return RasterImageFormat.Unknown
     End Function
 
     ''' <summary>

@@ -28,10 +28,7 @@ Public Class ImageSaveOptions
         ' The input is not range-checked; the result stays within 2 to 255 only for quality 0 to
         ' 100.
         Dim percent As Double = 1.0 - (quality / 100.0)
-        Dim qualityFactor As Integer
-        qualityFactor = lowerLimit + CInt((upperLimit - lowerLimit) * percent)
-
-        Return qualityFactor
+        Return lowerLimit + CInt((upperLimit - lowerLimit) * percent)
     End Function
 #End Region
 

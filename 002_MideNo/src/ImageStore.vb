@@ -37,8 +37,8 @@ Public Class ImageStore
     End Sub
 
     Public Shared Sub Save(ByVal image As Image, ByVal path As String, ByVal imageFormat As ImageFormat)
-        ' If the ImageFormat has no row in the table, this returns RasterImageFormat 0 instead of
-        ' throwing.
+        ' If the ImageFormat has no row in the table, this returns RasterImageFormat.Unknown instead
+        ' of throwing.
         Dim imageFormatInner As Leadtools.RasterImageFormat = ImageFiles.GetRasterImageFormat(imageFormat)
         Image.SaveOptions.CopyFrom(_SaveOptions)
         image.Save(path, imageFormatInner)

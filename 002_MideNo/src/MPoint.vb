@@ -47,8 +47,7 @@ Partial Public Class MPoint
 
     Public ReadOnly Property ToPointF() As PointF
         Get
-            Dim pointF As New PointF(CSng(_Point.X), CSng(_Point.Y))
-            Return pointF
+            Return New PointF(CSng(_Point.X), CSng(_Point.Y))
         End Get
     End Property
 

@@ -71,8 +71,7 @@ Public Class MSize
     Public ReadOnly Property ToRectangle() As Rectangle
         Get
             Dim location As New Point(0, 0)
-            Dim rectangle As New Rectangle(location, _Size)
-            Return rectangle
+            Return New Rectangle(location, _Size)
         End Get
     End Property
 

@@ -78,7 +78,7 @@ Public NotInheritable Class MathExt
             Throw New ArgumentNullException("items")
         End If
         Dim maxValue As Double = Double.MinValue
-        For i As Integer = 0 To CInt(items.Count) - 1
+        For i As Integer = 0 To items.Count - 1
             If items(i) > maxValue Then
                 maxValue = items(i)
             End If
@@ -91,7 +91,7 @@ Public NotInheritable Class MathExt
             Throw New ArgumentNullException("items")
         End If
         Dim maxValue As Single = Single.MinValue
-        For i As Integer = 0 To CInt(items.Count) - 1
+        For i As Integer = 0 To items.Count - 1
             If items(i) > maxValue Then
                 maxValue = items(i)
             End If
@@ -104,7 +104,7 @@ Public NotInheritable Class MathExt
             Throw New ArgumentNullException("items")
         End If
         Dim maxValue As Integer = Integer.MinValue
-        For i As Integer = 0 To CInt(items.Count) - 1
+        For i As Integer = 0 To items.Count - 1
             If items(i) > maxValue Then
                 maxValue = items(i)
             End If
@@ -120,7 +120,7 @@ Public NotInheritable Class MathExt
             Throw New ArgumentNullException("items")
         End If
         Dim minValue As Double = Double.MaxValue
-        For i As Integer = 0 To CInt(items.Count) - 1
+        For i As Integer = 0 To items.Count - 1
             If items(i) < minValue Then
                 minValue = items(i)
             End If
@@ -133,7 +133,7 @@ Public NotInheritable Class MathExt
             Throw New ArgumentNullException("items")
         End If
         Dim minValue As Single = Single.MaxValue
-        For i As Integer = 0 To CInt(items.Count) - 1
+        For i As Integer = 0 To items.Count - 1
             If items(i) < minValue Then
                 minValue = items(i)
             End If
@@ -146,7 +146,7 @@ Public NotInheritable Class MathExt
             Throw New ArgumentNullException("items")
         End If
         Dim minValue As Integer = Integer.MaxValue
-        For i As Integer = 0 To CInt(items.Count) - 1
+        For i As Integer = 0 To items.Count - 1
             If items(i) < minValue Then
                 minValue = items(i)
             End If

@@ -133,8 +133,8 @@ Partial Public Class MouseTool
 	Private _DirectCropFrameRightBottom As Boolean = True
 
 	Private Sub DrawContext_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
-		DirectCast(e, PaintEventArgs).Graphics.CompositingQuality = CompositingQuality.AssumeLinear
-		PaintSelection(DirectCast(e, PaintEventArgs).Graphics)
+		e.Graphics.CompositingQuality = CompositingQuality.AssumeLinear
+		PaintSelection(e.Graphics)
 	End Sub
 
 	Private Sub Control_MouseEnter(ByVal sender As Object, ByVal e As EventArgs)
@@ -166,8 +166,8 @@ Partial Public Class MouseTool
 			_Pos2.Y = Math.Min(Math.Max(0, e.Location.Y), _Control.Height)
 			_Pos2_Image = TransformViewerToImage(_Pos2)
 
-			Dim xdiff As Integer = Math.Abs(CInt(_Pos1.X - _Pos2.X))
-			Dim ydiff As Integer = Math.Abs(CInt(_Pos1.Y - _Pos2.Y))
+			Dim xdiff As Integer = Math.Abs(_Pos1.X - _Pos2.X)
+			Dim ydiff As Integer = Math.Abs(_Pos1.Y - _Pos2.Y)
 			Dim PointerPointDiff As Double = Math.Sqrt(Math.Pow(xdiff, 2) + Math.Pow(ydiff, 2))
 
 			' A drag of up to 20 viewer pixels counts as a click (Point), and anything longer
@@ -303,11 +303,11 @@ Partial Public Class MouseTool
 
 						' Width and height are taken in image pixels and converted with each
 						' axis' own DPI, so the mm label does not change with zoom.
-						Dim Mimage_pos_width As Integer = Math.Abs(CInt(_Pos2_Image.X - _Pos1_Image.X))
-						Dim Mimage_pos_height As Integer = Math.Abs(CInt(_Pos2_Image.Y - _Pos1_Image.Y))
+						Dim widthPixels As Integer = Math.Abs(_Pos2_Image.X - _Pos1_Image.X)
+						Dim heightPixels As Integer = Math.Abs(_Pos2_Image.Y - _Pos1_Image.Y)
 
-						Dim W As Single = PaperFormat.MillimetersFromPixel(Mimage_pos_width, _Control.ImageDpiX)
-						Dim H As Single = PaperFormat.MillimetersFromPixel(Mimage_pos_height, _Control.ImageDpiY)
+						Dim W As Single = PaperFormat.MillimetersFromPixel(widthPixels, _Control.ImageDpiX)
+						Dim H As Single = PaperFormat.MillimetersFromPixel(heightPixels, _Control.ImageDpiY)
 
 						Dim str As String = W.ToString & " mm x " & H.ToString & " mm"
 						graphics.DrawString(str, DrawingTools.FontArial8, DrawingTools.SolidBrushRed, CSng(rect.X), CSng(rect.Y))
@@ -526,7 +526,7 @@ Partial Public Class MouseTool
 		If _Dragging Then
 			'Neu (siehe Hack)
 			Dim rect As MRectangle = MRectangle.FromPoints(_Pos1_Image, _Pos2_Image)
-			Dim PartyFrame As Rectangle
+			Dim cropFrame As Rectangle
 
 			Select Case _SelectionMode
 				Case SelectionMode.ClipFrame
@@ -566,8 +566,8 @@ Partial Public Class MouseTool
 						_Selection.Size = _ClipSize				'Muss das sein??
 
 						'Neu. Wenn ein Frame ausgewählt wird als Partybox, dann wird es in Bildkoordinaten (Hires) selektiert.
-						PartyFrame = CalcCropFrame(_Pos1_Image.X, _Pos1_Image.Y, _ClipSize.Width, _ClipSize.Height)
-						_Selection.Rectangle = New MRectangle(PartyFrame)
+						cropFrame = CalcCropFrame(_Pos1_Image.X, _Pos1_Image.Y, _ClipSize.Width, _ClipSize.Height)
+						_Selection.Rectangle = New MRectangle(cropFrame)
 						RaiseEvent Selected(Me, New SelectionEventArgs(_Selection))
 					End If
 
@@ -668,9 +668,7 @@ Partial Public Class MouseTool
 	Public Function TransformImageToViewer(ByVal rect As MRectangle) As MRectangle
 		If rect Is Nothing Then Throw New ArgumentNullException("rect")
 
-		Dim r As New Rectangle
-		r = _Control.ImageToViewerRectangle(rect.ToRectangle, False)
-		Return New MRectangle(r)
+		Return New MRectangle(_Control.ImageToViewerRectangle(rect.ToRectangle, False))
 	End Function
 	''' <summary>
 	''' Transforms monitor coordinates to image coordinates. (dimension shift)
@@ -682,9 +680,7 @@ Partial Public Class MouseTool
 	Public Function TransformViewerToImage(ByVal rect As MRectangle) As MRectangle
 		If rect Is Nothing Then Throw New ArgumentNullException("rect")
 
-		Dim r As New Rectangle
-		r = _Control.ViewerToImageRectangle(rect.ToRectangle, False)
-		Return New MRectangle(r)
+		Return New MRectangle(_Control.ViewerToImageRectangle(rect.ToRectangle, False))
 	End Function
 	''' <summary>
 	''' Transforms monitor coordinates to image coordinates. (dimension shift)

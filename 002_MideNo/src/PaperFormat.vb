@@ -441,9 +441,9 @@ Public Class PaperFormat
     ''' <remarks></remarks>
     Public Shared Function EstimateDinFormat(ByVal width As Single, ByVal height As Single) As DinFormat
         ' With this switch set to False, the estimate always comes from EstimateDinFormatB.
-        Dim ShowTextLines As Boolean = False
+        Dim UseEstimateDinFormatA As Boolean = False
 
-        If (ShowTextLines) Then
+        If (UseEstimateDinFormatA) Then
             Return PaperFormat.EstimateDinFormatA(width, height)
         Else
             Return PaperFormat.EstimateDinFormatB(width, height)
@@ -490,7 +490,7 @@ Public Class PaperFormat
         Dim refAlignment As Alignment = PaperFormat.GetAlignment(width, height)
 
         ' Schalter: Euklid-Abstand verwenden oder nicht.
-        Dim MaxAllowedDeviation As Boolean = False
+        Dim UseEuclideanDistance As Boolean = False
         ' Minimaler Differenz-Wert.
         Dim MinDeviation As Double = Double.MaxValue
 
@@ -503,7 +503,7 @@ Public Class PaperFormat
             Dim DeltaHeight As Double = System.Math.Abs(height - PaperFormat.GetDinHeight(CompareDinFormat, refAlignment))
 
             ' Maßgeblich sind die Summe der jeweiligen Differenz-Quadrate von Breite & Höhe.
-            If (MaxAllowedDeviation) Then
+            If (UseEuclideanDistance) Then
                 ' Euklid-Abstand
                 Dim TempDifference As Double = System.Math.Sqrt((DeltaWidth * DeltaWidth) + (DeltaHeight * DeltaHeight))
                 If (TempDifference < MinDeviation) Then
@@ -555,7 +555,7 @@ Public Class PaperFormat
         Dim refAlignment As Alignment = PaperFormat.GetAlignment(width, height)
 
         ' Schalter: Euklid-Abstand verwenden oder nicht.
-        Dim MaxAllowedDeviation As Boolean = False
+        Dim UseEuclideanDistance As Boolean = False
         ' Minimaler Differenz-Wert.
         Dim MinDeviation As Double = Double.MaxValue
 
@@ -580,7 +580,7 @@ Public Class PaperFormat
             Dim DeltaHeight As Double = System.Math.Abs(height - vergleichsHöhe)
 
             ' Maßgeblich sind die Summe der jeweiligen Differenz-Quadrate von Breite & Höhe.
-            If (MaxAllowedDeviation) Then
+            If (UseEuclideanDistance) Then
                 ' Euklid-Abstand
                 Dim TempDifference As Double = System.Math.Sqrt((DeltaWidth * DeltaWidth) + (DeltaHeight * DeltaHeight))
                 If (TempDifference < MinDeviation) Then
