@@ -137,11 +137,6 @@ namespace EasyRaster.Tests
             using (Bitmap b = new Bitmap(file)) return new Bitmap(b);
         }
 
-        private static bool Dark(Bitmap b, int x, int y)
-        {
-            return b.GetPixel(x, y).GetBrightness() < 0.5;
-        }
-
         private int Pages { get { return All(Image).OfType<ListView>().Single().Items.Count; } }
 
         /// <summary>A white page with a black block, at the given resolution.</summary>

@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Drawing;
 using System.IO;
 using System.Linq;
 using System.Reflection;
@@ -87,6 +88,11 @@ namespace EasyRaster.Tests
         protected static IEnumerable<Control> All(Control control)
         {
             return control.Controls.Cast<Control>().SelectMany(c => new[] { c }.Concat(All(c)));
+        }
+
+        protected static bool Dark(Bitmap b, int x, int y)
+        {
+            return b.GetPixel(x, y).GetBrightness() < 0.5;
         }
     }
 }

@@ -528,10 +528,7 @@ namespace EasyRaster.Tests
             using (RasterImage saved = new RasterCodecs().Load(Path.Combine(target, "a.tif")))
                 Assert.Equal(new[] { 1, 562, 398 }, new[] { saved.PageCount, saved.Width, saved.Height });
             using (Bitmap b = new Bitmap(Path.Combine(target, "a.tif")))
-            {
-                Func<int, int, bool> dark = (x, y) => b.GetPixel(x, y).GetBrightness() < 0.5;
-                Assert.True(dark(300, 300) && dark(500, 215) && !dark(270, 300) && !dark(500, 195));
-            }
+                Assert.True(Dark(b, 300, 300) && Dark(b, 500, 215) && !Dark(b, 270, 300) && !Dark(b, 500, 195));
             Assert.Equal(new[] { "Workflow wurde beendet" }, messages);
         }
 
