@@ -156,7 +156,6 @@ Public Class Image
         _Info.NameWithExtension = String.Empty
         _Info.Outbound = String.Empty
         _Info.PixelFormat = String.Empty
-        _Info.Path = String.Empty
         _Info.ResolutionX = 0
         _Info.ResolutionY = 0
         _Info.Width = 0
@@ -273,6 +272,7 @@ Public Class Image
     ' The copy is cropped from the untouched image, because _Image is resized and whitened before
     ' the combine. Reordering these steps would lose the content.
     Dim kopie1 As RasterImage = _Image.CloneAll
+    Try
     Dim crop As New CropCommand
     With crop
       .Rectangle = _Image.RectangleToImage(RasterViewPerspective.TopLeft, New LeadRect(frame.X, frame.Y, frame.Width, frame.Height))
@@ -305,7 +305,9 @@ Public Class Image
     AddHandler combine.Progress, AddressOf Command_Progress
     combine.Run(kopie1)
 
-    kopie1.Dispose()
+    Finally
+      kopie1.Dispose()
+    End Try
   End Sub
   Public Sub CropAuto()
     Dim crop As New AutoCropCommand
@@ -659,9 +661,8 @@ Public Class Image
         .Options.RasterizeDocument.Load.YResolution = _LoadOptions.RasterizeResolutionDocument
 
         Dim image As RasterImage = Nothing
-        ' A failed codec load is swallowed. Status then stays Loading, _Image keeps its previous
-        ' value, and Loaded is not raised. Only errors outside this block reset Status to
-        ' Undefined and are rethrown.
+        ' A failed codec load is passed on to the outer handler, which resets Status to
+        ' Undefined and rethrows. _Image keeps its previous value, and Loaded is not raised.
         Try
           If (_LoadOptions.UseMaxPages) Then
             ' This loads pages 1 through maxPages, capped at the file's page count.
@@ -671,7 +672,7 @@ Public Class Image
             image = .Load(_Info.Path)
           End If
         Catch ex As Exception
-          image = Nothing
+          Throw
         End Try
         If (image IsNot Nothing) Then
           ' 1-bit images that arrive uncompressed are switched to RLE in memory.
@@ -692,6 +693,10 @@ Public Class Image
           _Info.FormatDescription = image.OriginalFormat.ToString
           _Info.PixelFormat = image.OriginalFormat.ToString
           _Info.IsLoaded = True
+          If (_Image IsNot Nothing) Then
+            RemoveHandler _Image.Changed, AddressOf Image_Changed
+            _Image.Dispose()
+          End If
           _Image = image
           AddHandler _Image.Changed, AddressOf Image_Changed
           _Status = ImageStatus.Ready

@@ -314,9 +314,9 @@ Public Class ImageControlTests
         Dim loaded = False
         Using image As New MideNo.Image(file)
             AddHandler image.Loaded, Sub(s, e) loaded = True
-            image.Load()
+            Assert.ThrowsAny(Of Exception)(Sub() image.Load())
             Assert.False(loaded)
-            Assert.Equal(ImageStatus.Loading, image.Status)
+            Assert.Equal(ImageStatus.Undefined, image.Status)
         End Using
     End Sub
 
