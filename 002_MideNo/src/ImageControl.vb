@@ -735,7 +735,10 @@ Public Class ImageControl
 
 			' If CreateImage throws, the assignment does not happen and _Image keeps its previous
 			' value. The display is done in ShowImage through the Loaded handler.
-			_Image = CreateImage(path)
+			Dim image As Image = CreateImage(path)
+			ClearImageViewer()
+			ClearImage()
+			_Image = image
 			_Image.Load()
 		Catch
 			Throw
