@@ -94,7 +94,7 @@ Partial Public Class MPoint
 
     Public Shared Operator <>(ByVal point1 As MPoint, ByVal point2 As MPoint) As Boolean
         If point1 Is Nothing Or point2 Is Nothing Then
-            Return False
+            Return True
         End If
         Return (point1._Point <> point2._Point)
     End Operator
