@@ -164,7 +164,7 @@ Partial Public Class MRectangle
 
     Public Shared Operator <>(ByVal rectangle1 As MRectangle, ByVal rectangle2 As MRectangle) As Boolean
         If rectangle1 Is Nothing Or rectangle2 Is Nothing Then
-            Return False
+            Return True
         End If
         Return (rectangle1._Rectangle <> rectangle2._Rectangle)
     End Operator
