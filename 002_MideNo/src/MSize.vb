@@ -115,7 +115,7 @@ Public Class MSize
 
     Public Shared Operator <>(ByVal size1 As MSize, ByVal size2 As MSize) As Boolean
         If size1 Is Nothing Or size2 Is Nothing Then
-            Return False
+            Return True
         End If
         Return (size1._Size <> size2._Size)
     End Operator
