@@ -76,6 +76,11 @@ Partial Public Class ZoomControl
     ''' </summary>
     ''' <remarks></remarks>
     Private _Dragging As Boolean = False
+    ''' <summary>
+    ''' Zeigt an, ob das Ziehen per Rechtsklick abgebrochen wurde.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private _Cancelled As Boolean = False
 #End Region
 
 #Region " Methods "
@@ -193,11 +198,13 @@ Partial Public Class ZoomControl
             ' Stelle den Status fest ob gezogen wird.
             _Dragging = True
 
-        ElseIf e.Button = System.Windows.Forms.MouseButtons.Right Then
+        ElseIf (e.Button And System.Windows.Forms.MouseButtons.Right) = System.Windows.Forms.MouseButtons.Right Then
+            ' Mono reports every held button with the press, so Right is tested as a flag.
             ' Stelle fest ob das überhaupt der Fall ist.
             If _Dragging Then
                 ' Vorgang abbrechen.
                 _Dragging = False
+                _Cancelled = True
             End If
         End If
     End Sub
@@ -327,9 +334,14 @@ Partial Public Class ZoomControl
             ' Stelle fest, dass nicht gezogen wird.
             _Dragging = False
 
+        ElseIf _Cancelled Then
+            ' Releases that end a cancelled drag leave the frames alone.
+            If Control.MouseButtons = System.Windows.Forms.MouseButtons.None Then
+                _Cancelled = False
+            End If
+
         ElseIf _Frames.Count > 0 Then
-            ' Reached on any release while not dragging, for example a right-click, or a left
-            ' release after a right-click cancelled the drag.
+            ' Reached on a release while not dragging, for example a right-click.
             Dim Contains As Boolean = False
             For i As Integer = _Frames.Count - 1 To 0 Step -1
                 If LocationInFrame(New MPoint(e.Location), _Frames(i)) Then
@@ -346,6 +358,7 @@ Partial Public Class ZoomControl
             ' Falls entweder lauter freie Bereiche vorhanden sind oder keine Rahmen erstellt wurden.
             If Not Contains Then
                 ' Entferne letzten Rahmen.
+                RaiseEvent FrameDeleted(Me, New FrameEventArgs(_Frames(_Frames.Count - 1)))
                 _Frames.RemoveAt(_Frames.Count - 1)
             End If
         End If
