@@ -100,6 +100,7 @@ Public Class MouseDrawContext : Inherits Form
     Private Sub ParentForm_SizeChanged(sender As Object, e As EventArgs)
         ' Ran an die aktuelle Größe des Bild-Controls
         Size = _ParentControl.Size
+        Location = _ParentControl.PointToScreen(Point.Empty)
     End Sub
 
     ''' <summary>
