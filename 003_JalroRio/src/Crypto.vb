@@ -31,7 +31,7 @@ Public Class clsCryptographer
         Try
             plainBytes = Encoding.UTF8.GetBytes(data)
 
-            mMemoryStream = New MemoryStream(data.Length * 2 - 1)
+            mMemoryStream = New MemoryStream(data.Length * 2)
             cStream = New CryptoStream(mMemoryStream, mSymmetricAlgorithm.CreateEncryptor, CryptoStreamMode.Write)
             cStream.Write(plainBytes, 0, plainBytes.Length)
             cStream.FlushFinalBlock()
