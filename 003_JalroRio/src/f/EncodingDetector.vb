@@ -34,6 +34,7 @@ Public Class EncodingDetector
     Public Shared Function TextImport(ByVal filename As String, ByVal defaultEncoding As Encoding, ByRef usedEncoding As Encoding) As String
 
         Dim FS As New FileStream(filename, FileMode.Open, FileAccess.Read)
+        Try
         Dim Bytes(FS.Length) As Byte
         FS.Read(Bytes, 0, FS.Length)
         ' Rewound because DetectEncodingXML loads the XDocument from this same stream after the
@@ -71,6 +72,9 @@ Public Class EncodingDetector
         End If
 
         FS.Close() : [Object].Release(FS) : Return ""
+        Finally
+            [Object].Release(FS)
+        End Try
 
     End Function
     ''' <summary>

@@ -46,6 +46,20 @@ Public Class HilfenTests
   End Sub
 
   <Fact>
+  Public Sub TextdateiWirdGelesenUndNachEinemFehlerFreigegeben()
+    Dim datei = Path.GetTempFileName()
+    Try
+      File.WriteAllText(datei, "Firma = Müller", New System.Text.UTF8Encoding(True))
+      Assert.Equal("Firma = Müller", JalroRio.f.File.Load.ToString(datei, Nothing))
+      File.WriteAllText(datei, "<?xml version=""1.0"" encoding=""unbekannt""?><a/>")
+      Assert.ThrowsAny(Of Exception)(Function() JalroRio.f.File.Load.ToString(datei, Nothing))
+      File.WriteAllText(datei, "")
+    Finally
+      File.Delete(datei)
+    End Try
+  End Sub
+
+  <Fact>
   Public Sub StartParameterUndVersion()
     Assert.False(Programm.StartParameter.Debug())
     Assert.Equal("4", Programm.Version.Main("4.0.1"))
