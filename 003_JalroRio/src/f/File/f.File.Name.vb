@@ -16,14 +16,14 @@ Public Class Name
         Dim FullPath As String = ""
         Dim Text As String = JalroRio.f.[String].Add(Pfad, GetFromPath.Filename.WithoutExtender(Dateiname), "\", True, False) & Trennzeichen
         Dim Zahl As String = ""
-        Dim Extender As String = "." & GetFromPath.Filename.Extender(Dateiname)
+        Dim Extender As String = If(Dateiname.Contains("."), "." & GetFromPath.Filename.Extender(Dateiname), "")
 
         Do
           Zahl = Zähler.ToString("D" & AnzahlStellen)
           FullPath = Text & Zahl & Extender
           Zähler += 1
           ' A ZählerMax of -1, or any value not above ZählerMin, disables the upper limit.
-          If ZählerMax > ZählerMin AndAlso Zähler > ZählerMax Then Return ""
+          If ZählerMax > ZählerMin AndAlso Zähler - 1 > ZählerMax Then Return ""
           ' More digits than AnzahlStellen, e.g. 1000 with 3 places, ends the search with "".
           If Zahl.Length > AnzahlStellen Then Return ""
         Loop While System.IO.File.Exists(FullPath)
