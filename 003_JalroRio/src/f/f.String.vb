@@ -32,14 +32,15 @@ Partial Public Class [String]
   ''' <param name="Zeichen">Zeichen</param>
   ''' <returns>bearbeiteter Text</returns>
   Shared Function Trim(ByVal Text As String, ByVal ParamArray Zeichen As String()) As String
-    ' Zeichen must not contain an empty string. StartsWith("") is always true, so the loop would
-    ' never end.
+    ' Empty strings in Zeichen are skipped. StartsWith("") is always true, so the loop would
+    ' otherwise never end.
     Dim ZeichenEntfernung As Boolean
     ' Repeats until a pass removes nothing: "\ x \" with " " and "\" first loses the backslashes,
     ' then the spaces, and ends as "x".
     Do
       ZeichenEntfernung = False
       For i As Integer = 0 To Zeichen.Count - 1
+        If Zeichen(i).Length = 0 Then Continue For
         If Text.StartsWith(Zeichen(i)) Then
           Text = Right(Text, Text.Length - Zeichen(i).Length)
           ZeichenEntfernung = True
