@@ -18,7 +18,8 @@ Partial Public Class MouseTool
 			_Selection.SelectionType = SelectionType.Point
 			_Dragging = True
 			RaiseEvent LMouseDown(Me, e)
-		ElseIf e.Button = MouseButtons.Right Then
+		ElseIf (e.Button And MouseButtons.Right) = MouseButtons.Right Then
+			' Mono reports every held button with the press, so Right is tested as a flag.
 			_Dragging = False
 			RaiseEvent RMouseDown(Me, e)
 		End If
