@@ -661,19 +661,15 @@ Public Class Image
         .Options.RasterizeDocument.Load.YResolution = _LoadOptions.RasterizeResolutionDocument
 
         Dim image As RasterImage = Nothing
-        ' A failed codec load is passed on to the outer handler, which resets Status to
-        ' Undefined and rethrows. _Image keeps its previous value, and Loaded is not raised.
-        Try
-          If (_LoadOptions.UseMaxPages) Then
-            ' This loads pages 1 through maxPages, capped at the file's page count.
-            Dim maxPages As Integer = Math.Min(info.TotalPages, _LoadOptions.MaxPages)
-            image = .Load(_Info.Path, 0, Leadtools.Codecs.CodecsLoadByteOrder.Rgb, 1, maxPages)
-          Else
-            image = .Load(_Info.Path)
-          End If
-        Catch ex As Exception
-          Throw
-        End Try
+        ' A failed codec load goes to the outer handler, which resets Status to Undefined and
+        ' rethrows. _Image keeps its previous value, and Loaded is not raised.
+        If (_LoadOptions.UseMaxPages) Then
+          ' This loads pages 1 through maxPages, capped at the file's page count.
+          Dim maxPages As Integer = Math.Min(info.TotalPages, _LoadOptions.MaxPages)
+          image = .Load(_Info.Path, 0, Leadtools.Codecs.CodecsLoadByteOrder.Rgb, 1, maxPages)
+        Else
+          image = .Load(_Info.Path)
+        End If
         If (image IsNot Nothing) Then
           ' 1-bit images that arrive uncompressed are switched to RLE in memory.
           If (image.BitsPerPixel = 1) And (Not image.IsCompressed) Then
