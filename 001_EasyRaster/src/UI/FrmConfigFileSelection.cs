@@ -98,8 +98,9 @@ namespace EasyRaster.UI {
             this.workStep.SourceDirectory = this.textBoxSource.Text;
             this.workStep.TargetDirectory = this.textBoxTarget.Text;
             this.workStep.TargetDirectory2 = this.textBoxTarget2.Text;
-            this.workStep.Format = ((this.comboBoxFormat.SelectedItem as ImageFormatItem).ImageFormat);
-            this.workStep.Format2 = ((this.comboBoxFormat2.SelectedItem as ImageFormatItem).ImageFormat);
+            // A format that the list lacks leaves the combo unselected and keeps its value.
+            this.workStep.Format = ((this.comboBoxFormat.SelectedItem as ImageFormatItem)?.ImageFormat ?? this.workStep.Format);
+            this.workStep.Format2 = ((this.comboBoxFormat2.SelectedItem as ImageFormatItem)?.ImageFormat ?? this.workStep.Format2);
             this.workStep.Quality = this.sliderQuality.Value;
             this.workStep.Quality2 = this.sliderQuality2.Value;
             this.workStep.MultipleTargetDirectories = this.checkBoxMultipleTargets.Checked;
@@ -184,8 +185,8 @@ namespace EasyRaster.UI {
             // formats are rejected. Two different formats of the same file type are rejected. A
             // pair where either side is Unknown is accepted once the values differ.
             if (string.Compare(this.textBoxTarget.Text, this.textBoxTarget2.Text, true) == 0) {
-                RasterImageFormat format = (RasterImageFormat)(this.comboBoxFormat.SelectedItem as ImageFormatItem).ImageFormat;
-                RasterImageFormat format2 = (RasterImageFormat)(this.comboBoxFormat2.SelectedItem as ImageFormatItem).ImageFormat;
+                RasterImageFormat format = (RasterImageFormat)((this.comboBoxFormat.SelectedItem as ImageFormatItem)?.ImageFormat ?? this.workStep.Format);
+                RasterImageFormat format2 = (RasterImageFormat)((this.comboBoxFormat2.SelectedItem as ImageFormatItem)?.ImageFormat ?? this.workStep.Format2);
                 bool bIsRealEqual = (format == format2);
                 if (!bIsRealEqual && (format != RasterImageFormat.Unknown) && (format2 != RasterImageFormat.Unknown)) {
                     ImageFileType imageFileType = ImageFiles.GetImageFileType(format);

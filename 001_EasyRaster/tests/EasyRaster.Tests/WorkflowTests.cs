@@ -492,6 +492,20 @@ namespace EasyRaster.Tests
         }
 
         [Fact]
+        public void TheFileSelectionDialogKeepsAnImportedFormatThatItsListLacks()
+        {
+            FileSelection files = new FileSelection { SourceDirectory = dir, TargetDirectory = dir, Format = (int)RasterImageFormat.TifJpeg422, MultipleTargetDirectories = true, TargetDirectory2 = dir, Format2 = (int)RasterImageFormat.Jpeg };
+            FrmWorkflowConfigurator configurator = new FrmWorkflowConfigurator(NewWorkflow("Import", files));
+            configurator.Show();
+            answers.Enqueue(f => Press(f, "buttonOK"));
+            List(configurator, "lbxWorkStepsSelected").SelectedIndex = 0;
+            Press(configurator, "buttonConfig");
+            Assert.Empty(messages);
+            Assert.Equal((int)RasterImageFormat.TifJpeg422, files.Format);
+            configurator.Close();
+        }
+
+        [Fact]
         public void TheSpoolerTakesFilesDroppedIntoItsFolderUntilItsWaitingIsCancelled()
         {
             string spool = Path.Combine(dir, "spool"), done = Directory.CreateDirectory(Path.Combine(dir, "done")).FullName, target = Directory.CreateDirectory(Path.Combine(dir, "out")).FullName;
